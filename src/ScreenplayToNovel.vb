@@ -602,7 +602,7 @@ Public Class ScreenplayToNovel
             ToolTip1.SetToolTip(openbutton, "Open File")
             ToolTip1.SetToolTip(savebutton, "Save File")
             ToolTip1.SetToolTip(viewreports, "View Reports")
-            ToolTip1.SetToolTip(CreateChapter, "Create Header")
+            ToolTip1.SetToolTip(CreateHeader, "Create Header")
             ToolTip1.SetToolTip(createsuper, "Create Super")
             ToolTip1.SetToolTip(MakeScreenplay, "Check / Write Screenplay")
             ToolTip1.SetToolTip(AddCharacterButton, "Add Character")
@@ -1468,7 +1468,7 @@ Public Class ScreenplayToNovel
             Else
                 RichTextBox1.DeselectAll()
                 checkdataset()
-                CreateChapter.ShowDialog()
+                My.Forms.CreateHeader.ShowDialog()
             End If
         End If
     End Sub
@@ -1481,7 +1481,7 @@ Public Class ScreenplayToNovel
         Next
         intLineCount = intlinecount + 1
     End Sub
-    Private Sub createsuper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub createsuper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles createsuper.Click
         checkdataset()
         My.Forms.createsuper.ShowDialog()
     End Sub
@@ -1579,7 +1579,7 @@ Public Class ScreenplayToNovel
         SaveToolStripMenuItem_onclick(sender, e)
     End Sub
     Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
-        ' An unsaved document goes to savebeforeclose and is not cleared here.
+        ' An unsaved document goes to savefrommain and is not cleared here.
         If saved = True Then
             RichTextBox1.Clear()
             mydataset.Clear()
@@ -1588,7 +1588,7 @@ Public Class ScreenplayToNovel
             mydatatableredo.Clear()
             mysave = ""
         Else
-            savebeforeclose.ShowDialog()
+            savefrommain.ShowDialog()
         End If
     End Sub
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class CreateChapter
+Partial Class CreateHeader
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,7 +22,7 @@ Partial Class CreateChapter
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CreateChapter))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CreateHeader))
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
         Me.IncludeHeader = New System.Windows.Forms.Button()
         Me.Button1 = New System.Windows.Forms.Button()
@@ -34,6 +34,7 @@ Partial Class CreateChapter
         Me.Button7 = New System.Windows.Forms.Button()
         Me.Button8 = New System.Windows.Forms.Button()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.INT_EXT = New System.Windows.Forms.ListBox()
         Me.SuspendLayout
         '
         'RichTextBox1
@@ -133,11 +134,20 @@ Partial Class CreateChapter
         Me.TextBox1.Size = New System.Drawing.Size(311, 191)
         Me.TextBox1.TabIndex = 14
         '
-        'CreateChapter
+        'INT_EXT
+        '
+        Me.INT_EXT.Items.AddRange(New Object() {"INT.", "EXT."})
+        Me.INT_EXT.Location = New System.Drawing.Point(340, 140)
+        Me.INT_EXT.Name = "INT_EXT"
+        Me.INT_EXT.Size = New System.Drawing.Size(60, 30)
+        Me.INT_EXT.TabIndex = 15
+        '
+        'CreateHeader
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6!, 13!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(692, 312)
+        Me.Controls.Add(Me.INT_EXT)
         Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.Button8)
         Me.Controls.Add(Me.Button7)
@@ -152,7 +162,7 @@ Partial Class CreateChapter
         Me.Icon = CType(resources.GetObject("$this.Icon"),System.Drawing.Icon)
         Me.MaximizeBox = false
         Me.MinimizeBox = false
-        Me.Name = "CreateChapter"
+        Me.Name = "CreateHeader"
         Me.Text = "Screenplay To Novel - Create Chapter"
         Me.ResumeLayout(false)
         Me.PerformLayout
@@ -169,4 +179,5 @@ End Sub
     Friend WithEvents Button7 As System.Windows.Forms.Button
     Friend WithEvents Button8 As System.Windows.Forms.Button
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents INT_EXT As System.Windows.Forms.ListBox
 End Class

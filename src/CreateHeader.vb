@@ -1,7 +1,7 @@
-Public Class CreateChapter
+Public Class CreateHeader
     Dim parser As New ParsingClass
     Dim thelinenumber As Integer = 0
-    Private Sub CreateChapter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CreateHeader_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Try
 
@@ -48,23 +48,30 @@ Public Class CreateChapter
 
         Try
 
+            ' The chosen INT. or EXT. and a space go before the typed header.
+            Dim strheader As String = RichTextBox1.Text
+            If INT_EXT.SelectedIndex > -1 Then
+                strheader = INT_EXT.SelectedItem & " " & strheader
+            End If
             ' The header is recorded before the paste. If a later step throws, this entry remains.
-            ScreenplayToNovel.AddLineToDataSet(ScreenplayToNovel.intLineCount, "HEADER", UCase(RichTextBox1.Text), "Description", thelinenumber, UCase(RichTextBox1.Text))
+            ScreenplayToNovel.AddLineToDataSet(ScreenplayToNovel.intLineCount, "HEADER", UCase(strheader), "Description", thelinenumber, UCase(strheader))
             Dim thertftext As String = RichTextBox1.Rtf
 
             thertftext = thertftext.Replace("\pard", "\pard\page")
 
             ' This replaces the user's clipboard with plain text, so styling from this box is not
             ' carried over. Clipboard.SetText throws on an empty string.
-            Clipboard.SetText(RichTextBox1.Text, TextDataFormat.Text)
+            Clipboard.SetText(strheader, TextDataFormat.Text)
 
-            ' Inserts at the main document's caret and replaces any selection there.
+            ' Inserts at the main document's caret and replaces any selection there; the caret
+            ' then stands after the pasted header, which is selected.
             ScreenplayToNovel.RichTextBox1.Paste()
-            ScreenplayToNovel.RichTextBox1.Select(thelinenumber, RichTextBox1.Lines(thelinenumber).Length)
+            ScreenplayToNovel.RichTextBox1.Select(ScreenplayToNovel.RichTextBox1.SelectionStart - strheader.Length, strheader.Length)
 
             doit()
 
             ScreenplayToNovel.RichTextBox1.DeselectAll()
+            ScreenplayToNovel.highlighttext(UCase(strheader), thelinenumber, "LightGreen")
 
             RichTextBox1.Clear()
 
