@@ -82,6 +82,8 @@ Public Class CreateHeader
         End Try
 
         Me.Hide()
+        ' Under Mono, a dialog that ends with Hide leaves the forms it disabled disabled.
+        ScreenplayToNovel.Enabled = True
 
     End Sub
     Private Sub IncludeHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncludeHeader.Click

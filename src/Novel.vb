@@ -255,6 +255,8 @@ Public Class Novel
         ' Hiding keeps this instance alive. Load does not fire again on a later Show, so the text
         ' is not reloaded unless loader is called.
         Hide()
+        ' Under Mono, a dialog that ends with Hide leaves the forms it disabled disabled.
+        ScreenplayToNovel.Enabled = True
     End Sub
     ''' <summary>
     ''' Title-cases each space-separated word, so "MARY JANE" becomes "Mary Jane".

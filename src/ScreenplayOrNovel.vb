@@ -55,6 +55,8 @@ Public Class ScreenplayOrNovel
                         Me.Hide()
                     End If
                 End If
+                ' Under Mono, a dialog that ends with Hide leaves the forms it disabled disabled.
+                My.Forms.ScreenplayToNovel.Enabled = True
             End If
         Catch ex As Exception
             ' Any failure above lands here, and if it happens before Hide, the dialog stays open.

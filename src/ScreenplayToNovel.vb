@@ -1271,16 +1271,9 @@ Public Class ScreenplayToNovel
         Try
             Dim myCompareMethod As CompareMethod = CompareMethod.Text
             Dim current As Integer = 0
-            Dim curlinecount As Integer = 0
-            If intplace = 0 Then
-                curlinecount = 1
-            Else
-                curlinecount = intplace
-            End If
-            ' InStr treats this 0-based char index as a 1-based start, so the search begins one
-            ' character before the line, on its line break. For example, a line starting at index
-            ' 40 is searched from index 39.
-            current = InStr(RichTextBox1.GetFirstCharIndexFromLine(curlinecount), RichTextBox1.Text, texttohighlight, myCompareMethod)
+            ' GetFirstCharIndexFromLine is 0-based and InStr is 1-based, so +1 starts the search at
+            ' the first character of the line, line 0 included.
+            current = InStr(RichTextBox1.GetFirstCharIndexFromLine(intplace) + 1, RichTextBox1.Text, texttohighlight, myCompareMethod)
             ' A miss leaves the text unchanged and reports nothing.
             If current > 0 Then
                 With RichTextBox1

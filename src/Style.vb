@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class Style
     Private Sub go_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles go.Click
-        Me.Hide()
+        Me.Close()
         Novel.ShowDialog()
     End Sub
 End Class

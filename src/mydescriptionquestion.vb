@@ -35,6 +35,8 @@ Public Class mydescriptionquestion
             Description.intnextplace = 0
             Description.intThePlace = 0
             'close description form
+            ' Under Mono, a form that this dialog has disabled ignores Close.
+            Description.Enabled = True
             Description.Close()
         Catch ex As Exception
             MsgBox("Error code 12-002: Error in adding text.")

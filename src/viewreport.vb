@@ -7,7 +7,7 @@ Public Class viewreport
             If RadioButton1.Checked = False And RadioButton2.Checked = False Then
                 MsgBox("Please choose a report to view.")
             Else
-                Me.Hide()
+                Me.Close()
                 If RadioButton1.Checked = True Then
                     My.Forms.ScreenplayToNovel.ReportToolStripMenuItem.PerformClick()
                 Else
