@@ -1,0 +1,167 @@
+Public Class OutputTests
+    ''' <summary>
+    ''' Tags a short scene as the dialogs store it and saves it as a project.
+    ''' </summary>
+    Private Shared Function TaggedAndSaved(ByVal novel As Boolean) As Global.ScreenplayToNovel.ScreenplayToNovel
+        Dim main = Ui.Start(novel)
+        main.RichTextBox1.Text = "INT. KITCHEN - NIGHT" & vbLf & "Mary comes in." & vbLf & """Hi there."" ""Sit down."" John sits." & vbLf & "EXT. STREET - DAY" & vbLf & "THREE YEARS LATER" & vbLf & "CUT TO:"
+        main.CharacterList.Items.AddRange({"MARY", "JOHN"})
+        main.AddLineToDataSet(1, "HEADER", "INT. KITCHEN - NIGHT", "Description", 0, "INT. KITCHEN - NIGHT")
+        main.AddLineToDataSet(1, "Desc", "Mary comes in.", "Description", 1, "Mary comes in.")
+        main.AddLineToDataSet(1, "Character", "Hi there.", "MARY", 2, """Hi there.""")
+        main.AddLineToDataSet(2, "Character", "Sit down.", "MARY", 2, """Sit down.""")
+        main.AddLineToDataSet(3, "Desc", "John sits.", "Description", 2, "John sits.")
+        main.AddLineToDataSet(1, "HEADER", "EXT. STREET - DAY", "Description", 3, "EXT. STREET - DAY")
+        main.AddLineToDataSet(1, "SUPER", "THREE YEARS LATER", "Description", 4, "THREE YEARS LATER")
+        main.AddLineToDataSet(1, "OUT", "CUT TO:", "Description", 5, "CUT TO:")
+        Ui.Save(main, "scene.rtf")
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' Make Screenplay, choosing the style when it asks, and the draft it shows.
+    ''' </summary>
+    Private Shared Function Draft(ByVal main As Global.ScreenplayToNovel.ScreenplayToNovel, ByVal style As Integer) As String
+        Dim text As String = ""
+        Ui.When(Of Global.ScreenplayToNovel.Style)(
+            Sub(f)
+                f.Styles.SelectedIndex = style
+                f.go.PerformClick()
+            End Sub)
+        Ui.When(Of Global.ScreenplayToNovel.Novel)(
+            Sub(f)
+                text = f.ScreenplayT.Text
+                f.CloseToolStripMenuItem.PerformClick()
+            End Sub)
+        main.MakeScreenplay.PerformClick()
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub NovelDraftPutsTheAttributionWhereTheStyleSays()
+        Ui.Run(Sub()
+                   Dim main = TaggedAndSaved(False)
+                   Dim before As String = Draft(main, 0)
+                   Assert.Contains(vbTab & "Mary said,""Hi there.""" & vbCrLf & vbTab & """Sit down.""" & vbCrLf & vbTab & "John sits.", before)
+                   Dim after As String = Draft(main, 1)
+                   Assert.Contains(vbTab & """Hi there,"" Mary said." & vbCrLf & vbTab & """Sit down.""" & vbCrLf, after)
+                   Assert.True(main.Enabled)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenplayDraftFromANovelIsSavedFromItsFileMenu()
+        Ui.Run(Sub()
+                   Dim main = TaggedAndSaved(True)
+                   Dim path As String = IO.Path.Combine(Ui.Folder, "draft.txt")
+                   Ui.When(Of Global.ScreenplayToNovel.Novel)(
+                       Sub(f)
+                           Ui.Choose(f.SaveFileDialog1, path)
+                           f.SaveToolStripMenuItem.PerformClick()
+                           f.Close()
+                       End Sub)
+                   main.MakeScreenplay.PerformClick()
+                   Dim text As String = IO.File.ReadAllText(path)
+                   Assert.StartsWith("FADE IN:" & vbLf & "INT. KITCHEN - NIGHT" & vbLf, text)
+                   Assert.Contains(Space(25) & "MARY" & vbLf & Space(12) & "Hi there.", text)
+                   Assert.Contains("THREE YEARS LATER", text)
+                   Assert.Contains(Space(44) & "CUT TO:", text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReportCountsTheTagsAndListsTheSceneHeaders()
+        Ui.Run(Sub()
+                   Dim main = TaggedAndSaved(True)
+                   Dim text As String = ""
+                   Ui.When(Of Global.ScreenplayToNovel.report)(
+                       Sub(f)
+                           f.Button1.PerformClick()
+                           text = f.RichTextBox1.Text.Replace(vbCr, "")
+                           f.Close()
+                       End Sub)
+                   main.ReportToolStripMenuItem.PerformClick()
+                   Assert.Contains("Number of scene headers: 2" & vbLf & "Interior (INT.): 1" & vbLf & "Exterior (EXT.): 1", text)
+                   Assert.Contains("Number of descriptions: 2" & vbLf & "Number of dialogue lines: 2" & vbLf & "Number of supers: 1" & vbLf & "Number of transitions: 1", text)
+                   Assert.Contains("Scene headers:" & vbLf & "INT. KITCHEN - NIGHT" & vbLf & "EXT. STREET - DAY" & vbLf, text)
+                   Assert.EndsWith("End of report.", text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ViewReportsOpensTheChosenReport()
+        Ui.Run(Sub()
+                   Dim main = TaggedAndSaved(False)
+                   Dim shown As New List(Of String)
+                   Ui.When(Of Global.ScreenplayToNovel.viewreport)(
+                       Sub(f)
+                           f.go.PerformClick()
+                           f.RadioButton1.Checked = True
+                           f.go.PerformClick()
+                       End Sub)
+                   Ui.When(Of Global.ScreenplayToNovel.report)(
+                       Sub(f)
+                           shown.Add(f.Name)
+                           f.Close()
+                       End Sub)
+                   main.viewreports.PerformClick()
+                   Ui.When(Of Global.ScreenplayToNovel.viewreport)(
+                       Sub(f)
+                           f.RadioButton2.Checked = True
+                           f.go.PerformClick()
+                       End Sub)
+                   Ui.When(Of Global.ScreenplayToNovel.CharacterReport)(
+                       Sub(f)
+                           shown.Add(f.Name)
+                           f.Close()
+                       End Sub)
+                   main.viewreports.PerformClick()
+                   Assert.Equal({"report", "CharacterReport"}, shown)
+                   Assert.Equal({"Please choose a report to view."}, Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UnsavedWorkIsFirstOfferedASave()
+        Ui.Run(Sub()
+                   Dim main = Ui.Start(False)
+                   main.RichTextBox1.Text = "Mary walks in."
+                   Dim asked As New List(Of String)
+                   Ui.When(Of Global.ScreenplayToNovel.save)(
+                       Sub(f)
+                           asked.Add(f.Label1.Text)
+                           f.Button2.PerformClick()
+                       End Sub)
+                   main.MakeScreenplay.PerformClick()
+                   Ui.When(Of Global.ScreenplayToNovel.savebeforreport)(
+                       Sub(f)
+                           asked.Add(f.Label1.Text)
+                           f.Button2.PerformClick()
+                       End Sub)
+                   main.ReportToolStripMenuItem.PerformClick()
+                   Ui.When(Of Global.ScreenplayToNovel.savefrommain)(
+                       Sub(f)
+                           asked.Add(f.Label1.Text)
+                           f.Button2.PerformClick()
+                       End Sub)
+                   main.CloseToolStripMenuItem.PerformClick()
+                   Assert.Equal("Mary walks in.", main.RichTextBox1.Text)
+                   Assert.Equal({"Would you like to save before making the draft?", "Would you like to save before viewing the report?", "Would you like to save before closing?"}, asked)
+
+                   main.saved = False
+                   Dim path As String = IO.Path.Combine(Ui.Folder, "saved.rtf")
+                   Ui.When(Of Global.ScreenplayToNovel.savebeforecharacterreport)(
+                       Sub(f)
+                           Ui.Choose(main.SaveFileDialog1, path)
+                           f.Button1.PerformClick()
+                       End Sub)
+                   main.CharacterReportToolStripMenuItem.PerformClick()
+                   Assert.True(main.saved)
+                   Assert.True(IO.File.Exists(path))
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+End Class
