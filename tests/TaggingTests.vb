@@ -1,6 +1,29 @@
 Public Class TaggingTests
     Private Const Story As String = "It is night." & vbLf & "Mary comes in." & vbLf & "She waits." & vbLf & vbLf & """Hello,"" Mary says."
 
+    ''' <summary>
+    ''' A novel started with the caret on the empty line 3 of a short story.
+    ''' </summary>
+    Private Shared Function StartOnAnEmptyLine() As Global.ScreenplayToNovel.ScreenplayToNovel
+        Dim main = Ui.Start(True)
+        main.RichTextBox1.Text = Story
+        main.RichTextBox1.Select(main.RichTextBox1.GetFirstCharIndexFromLine(3), 0)
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' The single tag row, the editor's line that shows its text, and its highlight.
+    ''' </summary>
+    Private Shared Sub AssertInserted(ByVal main As Global.ScreenplayToNovel.ScreenplayToNovel, ByVal line As Integer, ByVal type As String, ByVal text As String, ByVal colour As Color)
+        Assert.Equal(text, main.RichTextBox1.Lines(line))
+        Dim row As DataRow = main.mydataTable.Rows.Cast(Of DataRow)().Single()
+        Assert.Equal({type, text, "Description", text}, {row("Type"), row("Text"), row("Character"), row("Original")})
+        Assert.Equal(3, row("LineNumber"))
+        Assert.Equal(colour.ToArgb(), BackColorAt(main, text).ToArgb())
+        Assert.True(main.Enabled)
+        Assert.Empty(Ui.Messages)
+    End Sub
+
     Private Shared Function BackColorAt(ByVal main As Global.ScreenplayToNovel.ScreenplayToNovel, ByVal text As String) As Color
         main.RichTextBox1.Select(main.RichTextBox1.Text.IndexOf(text), text.Length)
         Return main.RichTextBox1.SelectionBackColor
@@ -31,9 +54,7 @@ Public Class TaggingTests
     <Fact>
     Public Sub CreateHeaderPutsTheChosenIntOrExtBeforeTheHeaderOnTheCurrentLine()
         Ui.Run(Sub()
-                   Dim main = Ui.Start(True)
-                   main.RichTextBox1.Text = Story
-                   main.RichTextBox1.Select(main.RichTextBox1.GetFirstCharIndexFromLine(3), 0)
+                   Dim main = StartOnAnEmptyLine()
                    Ui.When(Of Global.ScreenplayToNovel.CreateHeader)(
                        Sub(f)
                            f.INT_EXT.SelectedIndex = 0
@@ -41,63 +62,43 @@ Public Class TaggingTests
                            f.IncludeHeader.PerformClick()
                        End Sub)
                    main.CreateHeader.PerformClick()
-                   Assert.Equal("INT. KITCHEN - NIGHT", main.RichTextBox1.Lines(3))
-                   Dim row As DataRow = main.mydataTable.Rows.Cast(Of DataRow)().Single()
-                   Assert.Equal({"HEADER", "INT. KITCHEN - NIGHT", "INT. KITCHEN - NIGHT"}, {row("Type"), row("Text"), row("Original")})
-                   Assert.Equal(3, row("LineNumber"))
-                   Assert.Equal(Color.LightGreen.ToArgb(), BackColorAt(main, "INT. KITCHEN - NIGHT").ToArgb())
+                   AssertInserted(main, 3, "HEADER", "INT. KITCHEN - NIGHT", Color.LightGreen)
                    Assert.Equal("", Ui.Forms.CreateHeader.RichTextBox1.Text)
-                   Assert.True(main.Enabled)
-                   Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
 
     <Fact>
     Public Sub CreateSuperInsertsTheUpperCasedSuper()
         Ui.Run(Sub()
-                   Dim main = Ui.Start(True)
-                   main.RichTextBox1.Text = Story
-                   main.RichTextBox1.Select(main.RichTextBox1.GetFirstCharIndexFromLine(3), 0)
+                   Dim main = StartOnAnEmptyLine()
                    Ui.When(Of Global.ScreenplayToNovel.createsuper)(
                        Sub(f)
                            f.RichTextBox1.Text = "Three years later"
                            f.IncludeSuper.PerformClick()
                        End Sub)
                    main.createsuper.PerformClick()
-                   Assert.Equal("THREE YEARS LATER", main.RichTextBox1.Lines(4))
-                   Dim row As DataRow = main.mydataTable.Rows.Cast(Of DataRow)().Single()
-                   Assert.Equal({"SUPER", "THREE YEARS LATER", "Description", "THREE YEARS LATER"}, {row("Type"), row("Text"), row("Character"), row("Original")})
-                   Assert.Equal(Color.Yellow.ToArgb(), BackColorAt(main, "THREE YEARS LATER").ToArgb())
-                   Assert.Empty(Ui.Messages)
+                   AssertInserted(main, 4, "SUPER", "THREE YEARS LATER", Color.Yellow)
                End Sub)
     End Sub
 
     <Fact>
     Public Sub TransitionOutInsertsTheUpperCasedTransition()
         Ui.Run(Sub()
-                   Dim main = Ui.Start(True)
-                   main.RichTextBox1.Text = Story
-                   main.RichTextBox1.Select(main.RichTextBox1.GetFirstCharIndexFromLine(3), 0)
+                   Dim main = StartOnAnEmptyLine()
                    Ui.When(Of Global.ScreenplayToNovel.transition_out)(
                        Sub(f)
                            f.RichTextBox1.Text = "cut to:"
                            f.IncludeTransition.PerformClick()
                        End Sub)
                    main.trans_out.PerformClick()
-                   Assert.Equal("CUT TO:", main.RichTextBox1.Lines(4))
-                   Dim row As DataRow = main.mydataTable.Rows.Cast(Of DataRow)().Single()
-                   Assert.Equal({"OUT", "CUT TO:", "Description", "CUT TO:"}, {row("Type"), row("Text"), row("Character"), row("Original")})
-                   Assert.Equal(Color.Green.ToArgb(), BackColorAt(main, "CUT TO:").ToArgb())
-                   Assert.Empty(Ui.Messages)
+                   AssertInserted(main, 4, "OUT", "CUT TO:", Color.Green)
                End Sub)
     End Sub
 
     <Fact>
     Public Sub UndoTakesAnInsertedTagOffAndRedoPutsItBack()
         Ui.Run(Sub()
-                   Dim main = Ui.Start(True)
-                   main.RichTextBox1.Text = Story
-                   main.RichTextBox1.Select(main.RichTextBox1.GetFirstCharIndexFromLine(3), 0)
+                   Dim main = StartOnAnEmptyLine()
                    Ui.When(Of Global.ScreenplayToNovel.createsuper)(
                        Sub(f)
                            f.RichTextBox1.Text = "Three years later"
