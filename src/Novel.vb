@@ -267,7 +267,7 @@ Public Class Novel
         strChar = ""
         For Z = 0 To UBound(strArray)
             strChar = Mid(strArray(Z), 1, 1).ToUpper
-            strValue = Mid(strArray(Z), 2, strArray(Z).Length - 1).ToLower
+            strValue = Mid(strArray(Z), 2).ToLower
             strtemp = strtemp & " " & strChar & strValue
         Next
         strtemp = strtemp.Trim

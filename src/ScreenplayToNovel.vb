@@ -1472,7 +1472,7 @@ Public Class ScreenplayToNovel
                 intlinecount = intlinecount + 1
             End If
         Next
-        intLineCount = intlinecount + 1
+        Me.intLineCount = intlinecount + 1
     End Sub
     Private Sub createsuper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles createsuper.Click
         checkdataset()

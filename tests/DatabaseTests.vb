@@ -25,7 +25,7 @@ Public Class DatabaseTests
                    Assert.Equal("Desc", row("Type"))
                    Assert.Equal("Mary's dog walked in.", row("Text").ToString().Trim())
                    Assert.Equal("Mary's dog walks in.", row("Original"))
-                   Assert.Equal(2, row("LineNumber"))
+                   Assert.Equal({2, 1}, {row("LineNumber"), row("LineCount")})
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub

@@ -1,15 +1,16 @@
 Public Class OutputTests
     ''' <summary>
-    ''' Tags a short scene as the dialogs store it and saves it as a project.
+    ''' Tags a short scene as the dialogs store it, with the trailing space that a double-clicked
+    ''' name keeps, and saves it as a project.
     ''' </summary>
     Private Shared Function TaggedAndSaved(ByVal novel As Boolean) As Global.ScreenplayToNovel.ScreenplayToNovel
         Dim main = Ui.Start(novel)
         main.RichTextBox1.Text = "INT. KITCHEN - NIGHT" & vbLf & "Mary comes in." & vbLf & """Hi there."" ""Sit down."" John sits." & vbLf & "EXT. STREET - DAY" & vbLf & "THREE YEARS LATER" & vbLf & "CUT TO:"
-        main.CharacterList.Items.AddRange({"MARY", "JOHN"})
+        main.CharacterList.Items.AddRange({"MARY ", "JOHN"})
         main.AddLineToDataSet(1, "HEADER", "INT. KITCHEN - NIGHT", "Description", 0, "INT. KITCHEN - NIGHT")
         main.AddLineToDataSet(1, "Desc", "Mary comes in.", "Description", 1, "Mary comes in.")
-        main.AddLineToDataSet(1, "Character", "Hi there.", "MARY", 2, """Hi there.""")
-        main.AddLineToDataSet(2, "Character", "Sit down.", "MARY", 2, """Sit down.""")
+        main.AddLineToDataSet(1, "Character", "Hi there.", "MARY ", 2, """Hi there.""")
+        main.AddLineToDataSet(2, "Character", "Sit down.", "MARY ", 2, """Sit down.""")
         main.AddLineToDataSet(3, "Desc", "John sits.", "Description", 2, "John sits.")
         main.AddLineToDataSet(1, "HEADER", "EXT. STREET - DAY", "Description", 3, "EXT. STREET - DAY")
         main.AddLineToDataSet(1, "SUPER", "THREE YEARS LATER", "Description", 4, "THREE YEARS LATER")
@@ -64,7 +65,7 @@ Public Class OutputTests
                    main.MakeScreenplay.PerformClick()
                    Dim text As String = IO.File.ReadAllText(path)
                    Assert.StartsWith("FADE IN:" & vbLf & "INT. KITCHEN - NIGHT" & vbLf, text)
-                   Assert.Contains(Space(25) & "MARY" & vbLf & Space(12) & "Hi there.", text)
+                   Assert.Contains(Space(25) & "MARY " & vbLf & Space(12) & "Hi there.", text)
                    Assert.Contains("THREE YEARS LATER", text)
                    Assert.Contains(Space(44) & "CUT TO:", text)
                    Assert.Empty(Ui.Messages)
