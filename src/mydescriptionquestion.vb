@@ -35,8 +35,9 @@ Public Class mydescriptionquestion
             Description.intnextplace = 0
             Description.intThePlace = 0
             'close description form
-            ' Under Mono, a form that this dialog has disabled ignores Close.
-            Description.Enabled = True
+            ' Under Mono, Close is ignored while this dialog is open; the DialogResult ends
+            ' Description's modal loop.
+            Description.DialogResult = DialogResult.OK
             Description.Close()
         Catch ex As Exception
             MsgBox("Error code 12-002: Error in adding text.")

@@ -1,7 +1,9 @@
 -- Schema and word lists of stn.db.screenplay.mdb, the database beside the program.
 -- Each project's character list and tag rows are keyed by its 13-character ScreenplayToNovelID.
 CREATE TABLE tblCHARACTERS (ScreenplayToNovelID TEXT, CharacterName TEXT);
-CREATE TABLE tblSAVE_SCREENPLAY_TO_NOVEL (ScreenplayToNovelID TEXT, TheType TEXT, TheText TEXT, TheCharacter TEXT, TheOriginal TEXT, TheLineNumber INTEGER, TheLineCount INTEGER);
+-- A name compares without regard to trailing spaces, so one added with the space that a double-click
+-- selects matches its trimmed form.
+CREATE TABLE tblSAVE_SCREENPLAY_TO_NOVEL (ScreenplayToNovelID TEXT, TheType TEXT, TheText TEXT, TheCharacter TEXT COLLATE RTRIM, TheOriginal TEXT, TheLineNumber INTEGER, TheLineCount INTEGER);
 CREATE TABLE tblSAVE_REPORT_TEMP (TheCharacter TEXT, TheCount INTEGER, ScreenplayToNovelID TEXT);
 -- Make Description's word lists, one table a first letter. ALPHA_<letter> is read from a screenplay:
 -- Plural holds the present-tense word looked up, Past what it becomes. ALPHA_<letter>_NOVEL is read

@@ -139,9 +139,9 @@ Public Class DatabaseTests
         Ui.Run(Sub()
                    Dim main = Ui.Start(False)
                    main.RichTextBox1.Text = "Hi there. Come in. Thanks, Mary."
-                   main.CharacterList.Items.AddRange({"MARY", "JOHN"})
-                   main.AddLineToDataSet(1, "Character", "Hi there.", "MARY", 0, "Hi there.")
-                   main.AddLineToDataSet(2, "Character", "Come in.", "MARY", 0, "Come in.")
+                   main.CharacterList.Items.AddRange({"MARY ", "JOHN"})
+                   main.AddLineToDataSet(1, "Character", "Hi there.", "MARY ", 0, "Hi there.")
+                   main.AddLineToDataSet(2, "Character", "Come in.", "MARY ", 0, "Come in.")
                    main.AddLineToDataSet(3, "Character", "Thanks, Mary.", "JOHN", 0, "Thanks, Mary.")
                    Ui.Save(main, "report.rtf")
                    Dim text As String = ""
@@ -153,7 +153,7 @@ Public Class DatabaseTests
                        End Sub)
                    main.CharacterReportToolStripMenuItem.PerformClick()
                    Assert.Contains("Number of characters used: 2", text)
-                   Assert.Contains("MARY: 4 words." & vbCrLf & "JOHN: 2 words.", text)
+                   Assert.Contains("MARY : 4 words." & vbCrLf & "JOHN: 2 words.", text)
                    Assert.EndsWith("End of report.", text)
                    Assert.Empty(Ui.Messages)
                End Sub)
