@@ -1,4 +1,18 @@
 Public Class DatabaseTests
+    ''' <summary>
+    ''' Make Description on the editor's selection, answered Done; the description it added.
+    ''' </summary>
+    Private Shared Function Describe(ByVal main As Global.ScreenplayToNovel.ScreenplayToNovel) As String
+        Dim text As String = ""
+        Ui.When(Of Global.ScreenplayToNovel.mydescriptionquestion)(
+            Sub(f)
+                text = Ui.Forms.Description.thetext
+                f.AddDescription.PerformClick()
+            End Sub)
+        main.MakeDescriptionButton.PerformClick()
+        Return text
+    End Function
+
     <Fact>
     Public Sub SavedProjectOpensAgainWithTextCharactersAndTags()
         Ui.Run(Sub()
@@ -88,13 +102,7 @@ Public Class DatabaseTests
                    Dim main = Ui.Start(False)
                    main.RichTextBox1.Text = "He walks to the door and opens it." & vbLf & "She lies down."
                    main.RichTextBox1.Select(0, 34)
-                   Dim text As String = ""
-                   Ui.When(Of Global.ScreenplayToNovel.mydescriptionquestion)(
-                       Sub(f)
-                           text = Ui.Forms.Description.thetext
-                           f.AddDescription.PerformClick()
-                       End Sub)
-                   main.MakeDescriptionButton.PerformClick()
+                   Dim text As String = Describe(main)
                    Assert.Equal("He walked to the door and opened it.", text.Trim())
 
                    main.RichTextBox1.Select(35, 14)
@@ -105,12 +113,7 @@ Public Class DatabaseTests
                            Assert.Equal("Change to: lied?", f.ChangeButton2.Text)
                            f.ChangeButton2.PerformClick()
                        End Sub)
-                   Ui.When(Of Global.ScreenplayToNovel.mydescriptionquestion)(
-                       Sub(f)
-                           text = Ui.Forms.Description.thetext
-                           f.AddDescription.PerformClick()
-                       End Sub)
-                   main.MakeDescriptionButton.PerformClick()
+                   text = Describe(main)
                    Assert.Equal("She lied down.", text.Trim())
                    Assert.Equal(2, main.mydataTable.Rows.Count)
                    Assert.Empty(Ui.Messages)
@@ -123,13 +126,7 @@ Public Class DatabaseTests
                    Dim main = Ui.Start(True)
                    main.RichTextBox1.Text = "He walked to the door and opened it."
                    main.RichTextBox1.SelectAll()
-                   Dim text As String = ""
-                   Ui.When(Of Global.ScreenplayToNovel.mydescriptionquestion)(
-                       Sub(f)
-                           text = Ui.Forms.Description.thetext
-                           f.AddDescription.PerformClick()
-                       End Sub)
-                   main.MakeDescriptionButton.PerformClick()
+                   Dim text As String = Describe(main)
                    Assert.Equal("He walks to the door and opens it.", text.Trim())
                End Sub)
     End Sub
