@@ -321,11 +321,11 @@ Public Class Description
 
                     Table1 = dataSet1.Tables("Screen")
 
-                    ' The first "Y" row fills mypresenttext, mypasttext and the ChangeButton
-                    ' caption. A second "Y" row, found while mypresenttext is set, fills
-                    ' mypresenttext2 and ends the loop. A non-"Y" row is applied at once without
-                    ' asking: its value is appended, the word is marked LightBlue, and the method
-                    ' returns False.
+                    ' The first "Y" row fills mypresenttext and the ChangeButton caption, and
+                    ' mypasttext keeps the word as it stands in the text for Do Not Change. A
+                    ' second "Y" row, found while mypresenttext is set, fills mypresenttext2 and
+                    ' ends the loop. A non-"Y" row is applied at once without asking: its value is
+                    ' appended, the word is marked LightBlue, and the method returns False.
                     For Each datare In Table1.Rows()
 
                         boolAdd = False
@@ -338,7 +338,7 @@ Public Class Description
                             Else
                                 Me.mypresenttext = datare(plcol)
                                 Me.ChangeButton.Text = "Change to: " & datare(pastcol) & "?"
-                                Me.mypasttext = datare(plcol)
+                                Me.mypasttext = dataquerystring
                             End If
 
                         Else

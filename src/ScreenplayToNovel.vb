@@ -1433,7 +1433,9 @@ Public Class ScreenplayToNovel
     Private Sub MakeScreenplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeScreenplay.Click
         If saved = False Then 'find out of modified.
             save.ShowDialog()
-        Else
+        End If
+        ' The prompt leaves saved = True after Save or Not now, and the draft follows.
+        If saved = True Then
             ' bchoice is set by the ScreenplayOrNovel dialog shown at load. False opens Style and
             ' True opens Novel.
             If Not ScreenplayOrNovel.bchoice Then
@@ -1479,17 +1481,19 @@ Public Class ScreenplayToNovel
         My.Forms.createsuper.ShowDialog()
     End Sub
     Private Sub ReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportToolStripMenuItem.Click
+        If saved = False Then
+            savebeforreport.ShowDialog()
+        End If
         If saved = True Then
             report.ShowDialog()
-        Else
-            savebeforreport.ShowDialog()
         End If
     End Sub
     Private Sub CharacterReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CharacterReportToolStripMenuItem.Click
+        If saved = False Then
+            savebeforecharacterreport.ShowDialog()
+        End If
         If saved = True Then
             CharacterReport.ShowDialog()
-        Else
-            savebeforecharacterreport.ShowDialog()
         End If
     End Sub
     Private Sub viewreports_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles viewreports.Click
@@ -1499,7 +1503,8 @@ Public Class ScreenplayToNovel
         'check if saved
         If saved = False Then
             savefrommain.ShowDialog()
-        Else
+        End If
+        If saved = True Then
             Me.Close()
         End If
     End Sub
@@ -1572,7 +1577,10 @@ Public Class ScreenplayToNovel
         SaveToolStripMenuItem_onclick(sender, e)
     End Sub
     Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
-        ' An unsaved document goes to savefrommain and is not cleared here.
+        ' An unsaved document goes to savefrommain first, and is cleared once it leaves saved = True.
+        If saved = False Then
+            savefrommain.ShowDialog()
+        End If
         If saved = True Then
             RichTextBox1.Clear()
             mydataset.Clear()
@@ -1580,8 +1588,6 @@ Public Class ScreenplayToNovel
             mydataTable.Clear()
             mydatatableredo.Clear()
             mysave = ""
-        Else
-            savefrommain.ShowDialog()
         End If
     End Sub
 End Class

@@ -1,9 +1,8 @@
 Public Class savefrommain
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' saved is set only after the save call returns; Not now sets it without saving.
+        ' A completed save sets saved; a cancelled one leaves it False. Not now sets it without saving.
         My.Forms.ScreenplayToNovel.SaveToolStripMenuItem_onclick(sender, e)
-        My.Forms.ScreenplayToNovel.saved = True
         Me.Close()
 
     End Sub

@@ -13,6 +13,16 @@ Public Class DatabaseTests
         Return text
     End Function
 
+    ''' <summary>
+    ''' A novel or a screenplay started on the given text, all of it selected.
+    ''' </summary>
+    Private Shared Function StartSelected(ByVal novel As Boolean, ByVal text As String) As Global.ScreenplayToNovel.ScreenplayToNovel
+        Dim main = Ui.Start(novel)
+        main.RichTextBox1.Text = text
+        main.RichTextBox1.SelectAll()
+        Return main
+    End Function
+
     <Fact>
     Public Sub SavedProjectOpensAgainWithTextCharactersAndTags()
         Ui.Run(Sub()
@@ -121,11 +131,22 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub MakeDescriptionDoNotChangeKeepsTheWordAsItStands()
+        Ui.Run(Sub()
+                   Dim main = StartSelected(False, "She lies down. He lies.")
+                   Ui.When(Of Global.ScreenplayToNovel.Description)(
+                       Sub(f)
+                           f.DoNotchangeButton.PerformClick()
+                           f.DoNotchangeButton.PerformClick()
+                       End Sub)
+                   Assert.Equal("She lies down. He lies.", Describe(main).Trim())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MakeDescriptionFromANovelTurnsThePastIntoThePresent()
         Ui.Run(Sub()
-                   Dim main = Ui.Start(True)
-                   main.RichTextBox1.Text = "He walked to the door and opened it."
-                   main.RichTextBox1.SelectAll()
+                   Dim main = StartSelected(True, "He walked to the door and opened it.")
                    Dim text As String = Describe(main)
                    Assert.Equal("He walks to the door and opens it.", text.Trim())
                End Sub)

@@ -125,43 +125,71 @@ Public Class OutputTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The next window of type T goes into the list by its type's name, and is answered, or closed.
+    ''' </summary>
+    Private Shared Sub Note(Of T As Form)(ByVal shown As List(Of String), Optional ByVal answer As Action(Of T) = Nothing)
+        Ui.When(Of T)(
+            Sub(f)
+                shown.Add(f.GetType().Name)
+                If answer Is Nothing Then f.Close() Else answer(f)
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub UnsavedWorkIsFirstOfferedASave()
         Ui.Run(Sub()
                    Dim main = Ui.Start(False)
                    main.RichTextBox1.Text = "Mary walks in."
+                   Dim shown As New List(Of String)
                    Dim asked As New List(Of String)
-                   Ui.When(Of Global.ScreenplayToNovel.save)(
-                       Sub(f)
-                           asked.Add(f.Label1.Text)
-                           f.Button2.PerformClick()
-                       End Sub)
+                   Note(Of Global.ScreenplayToNovel.save)(shown, Sub(f) f.Button2.PerformClick())
+                   Note(Of Global.ScreenplayToNovel.Style)(shown)
                    main.MakeScreenplay.PerformClick()
-                   Ui.When(Of Global.ScreenplayToNovel.savebeforreport)(
+                   main.saved = False
+                   Note(Of Global.ScreenplayToNovel.savebeforreport)(shown,
                        Sub(f)
                            asked.Add(f.Label1.Text)
                            f.Button2.PerformClick()
                        End Sub)
+                   Note(Of Global.ScreenplayToNovel.report)(shown)
                    main.ReportToolStripMenuItem.PerformClick()
-                   Ui.When(Of Global.ScreenplayToNovel.savefrommain)(
+                   main.saved = False
+                   Dim path As String = IO.Path.Combine(Ui.Folder, "saved.rtf")
+                   Note(Of Global.ScreenplayToNovel.savebeforecharacterreport)(shown,
+                       Sub(f)
+                           asked.Add(f.Label1.Text)
+                           Ui.Choose(main.SaveFileDialog1, path)
+                           f.Button1.PerformClick()
+                       End Sub)
+                   Note(Of Global.ScreenplayToNovel.CharacterReport)(shown)
+                   main.CharacterReportToolStripMenuItem.PerformClick()
+                   Assert.True(IO.File.Exists(path))
+                   main.saved = False
+                   Note(Of Global.ScreenplayToNovel.savefrommain)(shown,
                        Sub(f)
                            asked.Add(f.Label1.Text)
                            f.Button2.PerformClick()
                        End Sub)
                    main.CloseToolStripMenuItem.PerformClick()
-                   Assert.Equal("Mary walks in.", main.RichTextBox1.Text)
-                   Assert.Equal({"Would you like to save before making the draft?", "Would you like to save before viewing the report?", "Would you like to save before closing?"}, asked)
+                   Assert.Equal("", main.RichTextBox1.Text)
+                   Assert.Equal({"save", "Style", "savebeforreport", "report", "savebeforecharacterreport", "CharacterReport", "savefrommain"}, shown)
+                   Assert.Equal({"Would you like to save before viewing the report?", "Would you like to save before viewing the character report?", "Would you like to save before closing?"}, asked)
 
+                   ' A save cancelled in its file dialog goes on to nothing; Exit ends after one prompt.
+                   main.RichTextBox1.Text = "Mary walks in."
                    main.saved = False
-                   Dim path As String = IO.Path.Combine(Ui.Folder, "saved.rtf")
-                   Ui.When(Of Global.ScreenplayToNovel.savebeforecharacterreport)(
+                   Note(Of Global.ScreenplayToNovel.savefrommain)(shown,
                        Sub(f)
-                           Ui.Choose(main.SaveFileDialog1, path)
+                           Ui.Choose(main.SaveFileDialog1, Nothing)
                            f.Button1.PerformClick()
                        End Sub)
-                   main.CharacterReportToolStripMenuItem.PerformClick()
-                   Assert.True(main.saved)
-                   Assert.True(IO.File.Exists(path))
+                   main.CloseToolStripMenuItem.PerformClick()
+                   Assert.Equal("Mary walks in.", main.RichTextBox1.Text)
+                   Note(Of Global.ScreenplayToNovel.savefrommain)(shown, Sub(f) f.Button2.PerformClick())
+                   main.ExitToolStripMenuItem.PerformClick()
+                   Assert.True(main.IsDisposed)
+                   Assert.Equal(9, shown.Count)
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub

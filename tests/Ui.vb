@@ -59,14 +59,14 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' The next time the file dialog is shown, choose this file.
+    ''' The next time the file dialog is shown, choose this file, or cancel for Nothing.
     ''' </summary>
     Friend Sub Choose(ByVal dialog As FileDialog, ByVal path As String)
         answers.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(FileDialog),
             Sub(f)
                 Dim field = Function(name As String) GetType(FileDialog).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
                 DirectCast(field("fileNameComboBox"), ComboBox).Text = path
-                DirectCast(field("openSaveButton"), Button).PerformClick()
+                DirectCast(field(If(path Is Nothing, "cancelButton", "openSaveButton")), Button).PerformClick()
             End Sub))
     End Sub
 
