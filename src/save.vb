@@ -1,16 +1,17 @@
 ''' <summary>
-''' Asks to save before the draft is made. Save saves, and Not now goes on without saving: either
-''' leaves saved = True, and the command that asked goes on. A cancelled save leaves it False.
+''' Asks to save before the draft is made, with savefrommain's buttons: Save saves, and Not now goes
+''' on without saving. Either leaves saved = True, and the command that asked goes on. A cancelled
+''' save leaves it False.
 ''' </summary>
 Public Class save
+    Inherits savefrommain
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        My.Forms.ScreenplayToNovel.SaveToolStripMenuItem_onclick(sender, e)
-        Me.Close()
-    End Sub
-
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        My.Forms.ScreenplayToNovel.saved = True
-        Me.Close()
+    Public Sub New()
+        MyBase.New()
+        Label1.Text = "Would you like to save before making the draft?"
+        Text = "Screenplay To Novel - Save"
+        ' The inherited ClientSize is already scaled to the screen's font, so it widens in proportion,
+        ' from savefrommain's 284 to this prompt's 304.
+        ClientSize = New Size(ClientSize.Width * 304 \ 284, ClientSize.Height)
     End Sub
 End Class
