@@ -11,6 +11,7 @@ Public Class CharacterReport
     ''' characters ranked by word count through the temporary table.
     ''' </summary>
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Dim mydbconn As New OleDbConnection(ScreenplayToNovel.connString)
         Try
             RichTextBox1.Clear()
             RichTextBox1.AppendText("*Character Report:" & vbCrLf)
@@ -19,7 +20,6 @@ Public Class CharacterReport
             ' lines, so the two can differ.
             RichTextBox1.AppendText("Number of Characters: " & ScreenplayToNovel.CharacterList.Items.Count & vbCrLf & vbCrLf)
             Dim onlydialogue, onlyexterior, onlyinterior, numberofwords, numberofwordsinparenthetical, wordtotal As Integer
-            Dim mydbconn As New OleDbConnection(ScreenplayToNovel.connString)
             Dim characterlist As String
             mydbconn.Open()
             ' Sorting by line number lists the cast in order of first appearance.
@@ -100,10 +100,10 @@ Public Class CharacterReport
                 ' The last entry ends with a period. With no characters, index 0 is the last
                 ' entry, so the cast line prints only ".".
                 If A = UBound(characters) Then
-                    characterlist = characterlist & characters(A).Trim & "."
+                    characterlist = characterlist & characters(A).Trim.Replace("##", "'") & "."
                 Else
                     If A > 0 Then
-                        characterlist = characterlist & characters(A).Trim & ", "
+                        characterlist = characterlist & characters(A).Trim.Replace("##", "'") & ", "
                     End If
                 End If
             Next
@@ -113,6 +113,12 @@ Public Class CharacterReport
             mydahead.Dispose()
 
             RichTextBox1.AppendText(vbCrLf & "Number of words in dialogue: " & numberofwords & vbCrLf & vbCrLf)
+
+            ' This clears rows for every ScreenplayToNovelID, so rows that a failed report left
+            ' behind are not ranked again below.
+            Dim mycom4 As New OleDbCommand("DELETE * FROM tblSAVE_REPORT_TEMP;", mydbconn)
+            mycom4.ExecuteNonQuery()
+            mycom4.Dispose()
 
             Dim mycom1 As New OleDbCommand("SELECT DISTINCT(TheCharacter) FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? AND THETYPE = 'Character';", mydbconn)
             mycom1.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
@@ -172,22 +178,17 @@ Public Class CharacterReport
             mydthead2 = mydshome2.Tables("DATERS")
 
             For Each getrec As DataRow In mydthead2.Rows
-                RichTextBox1.AppendText(getrec("TheCharacter") & ": " & getrec("TheCount") & " words." & vbCrLf)
+                RichTextBox1.AppendText(getrec("TheCharacter").replace("##", "'") & ": " & getrec("TheCount") & " words." & vbCrLf)
             Next
 
             RichTextBox1.AppendText(vbCrLf)
-
-            ' This clears rows for every ScreenplayToNovelID, not only mysave. If an exception
-            ' skips this line, the rows stay and show up again in the next ranking.
-            Dim mycom4 As New OleDbCommand("DELETE * FROM tblSAVE_REPORT_TEMP;", mydbconn)
-            mycom4.ExecuteNonQuery()
-            mycom4.Dispose()
             RichTextBox1.AppendText("End of report.")
             mydas1.Dispose()
             mydshome1.Dispose()
             mydthead1.Dispose()
             mydbconn.Close()
         Catch ex As Exception
+            mydbconn.Close()
             ' Any failure in any step ends the report with this fixed message, and the exception
             ' details are not shown.
             MsgBox("Error code 6-001: Error creating character report.")

@@ -33,6 +33,8 @@ Public Class CreateHeader
 
             If (e.KeyChar = Chr(13)) Then
 
+                ' Handled keeps the Enter key out of the box that IncludeHeaderInPlay clears.
+                e.Handled = True
                 IncludeHeaderInPlay()
 
             End If
@@ -53,8 +55,6 @@ Public Class CreateHeader
             If INT_EXT.SelectedIndex > -1 Then
                 strheader = INT_EXT.SelectedItem & " " & strheader
             End If
-            ' The header is recorded before the paste. If a later step throws, this entry remains.
-            ScreenplayToNovel.AddLineToDataSet(ScreenplayToNovel.intLineCount, "HEADER", UCase(strheader), "Description", thelinenumber, UCase(strheader))
             Dim thertftext As String = RichTextBox1.Rtf
 
             thertftext = thertftext.Replace("\pard", "\pard\page")
@@ -66,6 +66,8 @@ Public Class CreateHeader
             ' Inserts at the main document's caret and replaces any selection there; the caret
             ' then stands after the pasted header, which is selected.
             ScreenplayToNovel.RichTextBox1.Paste()
+            ' The header is recorded once it is in the document, so a failed paste records nothing.
+            ScreenplayToNovel.AddLineToDataSet(ScreenplayToNovel.intLineCount, "HEADER", UCase(strheader), "Description", thelinenumber, UCase(strheader))
             ScreenplayToNovel.RichTextBox1.Select(ScreenplayToNovel.RichTextBox1.SelectionStart - strheader.Length, strheader.Length)
 
             doit()

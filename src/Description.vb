@@ -58,9 +58,11 @@ Public Class Description
                     thetext = thetext + " " + thestring
             End Select
 
-            ' Both suggestions are cleared so the next lookup starts empty; dodataquery uses an
-            ' empty mypresenttext to route the first "Y" row to ChangeButton.
+            ' All the suggestions are cleared so the next lookup starts empty; dodataquery uses an
+            ' empty mypresenttext to route the first "Y" row to ChangeButton, and highlighttext
+            ' shows ChangeButton2 only for a non-empty mypresenttext2.
             mypresenttext = ""
+            mypresenttext2 = ""
             mypasttext = ""
         Catch ex As Exception
             MsgBox("Error code 5-001: Error in adding a line.") 'dev
@@ -249,9 +251,9 @@ Public Class Description
         Dim boolAdd As Boolean = True
         If dataquerystring <> "" Then
 
+            Dim myconnection As _
+            New System.Data.OleDb.OleDbConnection(ScreenplayToNovel.connString)
             Try
-                Dim myconnection As _
-                New System.Data.OleDb.OleDbConnection(ScreenplayToNovel.connString)
 
                 ' bye pass if there's a ' in the word
                 If dataquerystring.Contains("'") Or dataquerystring = " " Then
@@ -264,7 +266,7 @@ Public Class Description
                 ' starting with a listed lowercase letter are looked up; all others go through
                 ' unchanged.
                 Dim myarray() As String = {"a", "b", "c", "d", "e", "f", "g", _
-                                           "h", "i", "j", "k", "l", "m", _
+                                           "h", "i", "j", "k", "l", "m", "n", _
                                            "o", "p", "q", "r", "s", "t", "u", _
                                            "v", "w", "x", "y", "z"}
 
@@ -367,6 +369,7 @@ Public Class Description
 gotobyepass:
 
             Catch ex As Exception
+                myconnection.Close()
                 MsgBox(ex.Message)
             End Try
 

@@ -51,12 +51,10 @@ Public Class Novel
                                 End If
                             Else
                                 strtemp = MyDataRow("TheText").replace("##", "'")
-                                ' This takes the last character. Empty text gives Mid a start of
-                                ' 0, which throws.
-                                strline = Mid(strtemp, strtemp.Length, 1)
-                                ' Only a final "." takes this branch. Any other final character is
-                                ' replaced by the comma before the attribution, or put back when
-                                ' the speaker repeats.
+                                ' This takes the last character, or "" for empty text.
+                                strline = Strings.Right(strtemp, 1)
+                                ' Only a final "." takes this branch, where it becomes the comma
+                                ' before the attribution, or stays when the speaker repeats.
                                 If strline = "." And Not strline = "!" And Not strline = "?" Then
                                     strtemp = Mid(strtemp, 1, strtemp.Length - 1)
                                     strtemp = strtemp & ","
@@ -68,13 +66,16 @@ Public Class Novel
                                         ScreenplayT.AppendText("""" & strtemp & """ " & AssembleName(MyDataRow("TheCharacter").replace("##", "'")) & " said." & vbNewLine)
                                     End If
                                 Else
-                                    strtemp = Mid(strtemp, 1, strtemp.Length - 1)
-                                    strtemp = strtemp & ","
+                                    ' A final "!" or "?" stays before the attribution. Any other
+                                    ' final mark becomes the comma, and a final letter or digit is
+                                    ' kept before it. A repeat speaker's text stays as it is.
                                     If CheckName(MyDataRow("TheCharacter")) Then
-                                        strtemp = Mid(strtemp, 1, strtemp.Length - 1)
-                                        strtemp = strtemp & strline & """"
-                                        ScreenplayT.AppendText("""" & strtemp & vbNewLine)
+                                        ScreenplayT.AppendText("""" & strtemp & """" & vbNewLine)
                                     Else
+                                        If Not (strline = "!" Or strline = "?") Then
+                                            If Char.IsPunctuation(strline) Then strtemp = Mid(strtemp, 1, strtemp.Length - 1)
+                                            strtemp = strtemp & ","
+                                        End If
                                         ScreenplayT.AppendText("""" & strtemp & """ " & AssembleName(MyDataRow("TheCharacter").replace("##", "'")) & " said." & vbNewLine)
                                     End If
                                 End If
@@ -98,7 +99,7 @@ Public Class Novel
                             ScreenplayT.AppendText(vbnamespacefunction("N") & UCase(MyDataRow("TheCharacter").replace("##", "'")) & vbNewLine)
                             Call assemblelines(MyDataRow("TheText").replace("##", "'") & vbNewLine & vbNewLine, False)
                         Case "HEADER"
-                            ScreenplayT.AppendText(UCase(MyDataRow("TheText")) & vbNewLine & vbNewLine)
+                            ScreenplayT.AppendText(UCase(MyDataRow("TheText").replace("##", "'")) & vbNewLine & vbNewLine)
                         Case "OUT"
                             ' "0" here is the digit zero. OUT rows get a 44-space indent.
                             ScreenplayT.AppendText(vbnamespacefunction("0") & UCase(MyDataRow("TheText").replace("##", "'")) & vbNewLine & vbNewLine)
@@ -225,7 +226,7 @@ Public Class Novel
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
         Try
 
-            SaveFileDialog1.InitialDirectory = Application.ExecutablePath()
+            SaveFileDialog1.InitialDirectory = Application.StartupPath()
             If Not ScreenplayOrNovel.bchoice Then
                 SaveFileDialog1.DefaultExt = "rtf"
                 SaveFileDialog1.FileName = "Novel"
@@ -236,7 +237,7 @@ Public Class Novel
                 SaveFileDialog1.Filter = "Text File (*.txt)|*.txt"
             End If
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-                ScreenplayT.SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.PlainText)
+                ScreenplayT.SaveFile(SaveFileDialog1.FileName, If(IO.Path.GetExtension(SaveFileDialog1.FileName).ToLower = ".rtf", RichTextBoxStreamType.RichText, RichTextBoxStreamType.PlainText))
             End If
         Catch ex As Exception
             MsgBox("Error code 3-005:  Error in Save function Strip menu.")

@@ -35,7 +35,7 @@ Public Class ParsingClass
     End Function
 
     Function checksaidbefore(ByVal strString As String) As Boolean
-        Return Regex.IsMatch(strString, "\b(said,)\b")
+        Return Regex.IsMatch(strString, "\b(said,)")
     End Function
     Function returnCODE(ByVal strString As String) As String
         Dim strWord As String
@@ -44,25 +44,27 @@ Public Class ParsingClass
         Return strWord
     End Function
     Function converttexttortf(ByVal strstring As String) As String
-        Dim rtf As New DataObject
-        rtf.SetData(DataFormats.Rtf, strstring)
-        Return rtf.GetData(DataFormats.Rtf)
+        Using rtf As New RichTextBox
+            rtf.Text = strstring
+            Return rtf.Rtf
+        End Using
 
     End Function
 
     Function returnRTF(ByVal strString As String) As String
         Dim strWord As String
-        ' Mid is 1-based, so this starts at the 13th character, and a length past the end is
-        ' clipped: a 20-character entry yields characters 13 to 20.
-        strWord = Mid(strString, 13, strString.Length)
+        ' Mid is 1-based, so this starts at the 14th character, just after the 13 that returnCODE
+        ' takes, and a length past the end is clipped: a 20-character entry yields characters 14
+        ' to 20.
+        strWord = Mid(strString, 14, strString.Length)
         Return strWord
     End Function
     Function checkdialogue(ByVal strstring As String) As Boolean
-        Return Regex.IsMatch(strstring, "\b(-""|,""|.""" & ")\b")
+        Return Regex.IsMatch(strstring, "\b(-""|,""|\.""" & ")")
     End Function
 
     Function checksaidafter(ByVal strstring As String) As Boolean
-        Return Regex.IsMatch(strstring, "\b(said.)\b")
+        Return Regex.IsMatch(strstring, "\b(said\.)")
     End Function
     Function checksaid(ByVal strstring As String) As Boolean
         ' Whole-word and case-sensitive, so "said" matches but "Said" and "saidst" do not.
@@ -76,7 +78,7 @@ Public Class ParsingClass
         Return Regex.IsMatch(strstring, "\b(EXT)\b")
     End Function
     Function checkparagraph(ByVal strstring As String) As Boolean
-        Return Regex.IsMatch(strstring, "(?\b\w\b)\w*" & "tab" & "\*w\b")
+        Return Regex.IsMatch(strstring, "\b(\w*" & "tab" & "\w*)\b")
     End Function
     Friend Function RemoveTags(ByVal rtfText As String) As String
         Dim output As String

@@ -13,7 +13,9 @@ Public Class Regers
         Dim bIsReg As Boolean = False
         Dim strRegValue As String
 
-        strRegValue = My.Computer.Registry.ClassesRoot.OpenSubKey(".nts").GetValue("")
+        ' An unregistered extension has no key, and gives False.
+        Dim key As RegistryKey = My.Computer.Registry.ClassesRoot.OpenSubKey(".nts")
+        If key IsNot Nothing Then strRegValue = key.GetValue("")
         If strRegValue = "nts_auto_file" Then
             bIsReg = True
         End If

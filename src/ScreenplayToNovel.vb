@@ -124,9 +124,9 @@ Public Class ScreenplayToNovel
     End Sub
     Private Sub UndoToolStripMenuItem_onclick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click
         Try
-            ' Undo is disabled before this click removes its row, when only one row is left or the
-            ' table has fallen below the boundary.
-            If mydataTable.Rows.Count = 1 Or mydataTable.Rows.Count < undocount Then
+            ' Undo is disabled before this click removes its row, when that row is the last one
+            ' above the boundary.
+            If mydataTable.Rows.Count <= undocount + 1 Then
                 UndoToolStripMenuItem.Enabled = False
             End If
             ' undocount is the row count at the last typed or deleted character, or the last cut.
@@ -164,7 +164,8 @@ Public Class ScreenplayToNovel
 
                     Else
                         ' The method exits before the Delete below, so the row stays in the undo
-                        ' table.
+                        ' table, and its copy leaves the redo table again.
+                        mydatasetredo.Tables("ScreenplayToNovelRedo").Rows(mydatatableredo.Rows.Count - 1).Delete()
                         MessageBox.Show("String: '" & mydataTable.Rows(mydataTable.Rows.Count - 1).Item("Original") & "' not found", "No Matches", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
@@ -236,31 +237,29 @@ Public Class ScreenplayToNovel
         End Try
     End Sub
     ''' <summary>
-    ''' All documents, tag tables and the project id are cleared before the dialog appears.
-    ''' Cancelling still leaves an empty editor with saved = True.
+    ''' All documents, tag tables and the project id are cleared once a file is chosen.
+    ''' Cancelling leaves the editor, its tags and saved as they were.
     ''' </summary>
     Private Sub OpenToolStripMenuItem_onclick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Dim connection As New OleDb.OleDbConnection(connString)
         Try
-            RichTextBox1.Clear()
-            mydataset.Clear()
-            mydatasetredo.Clear()
-            mydataTable.Clear()
-            mydatatableredo.Clear()
-            mysave = ""
             OpenFileDialog1.Filter = "*Rich Text Files (*.rtf)|*.rtf"
             OpenFileDialog1.FileName = ""
-            Dim connection As New OleDb.OleDbConnection(connString)
             connection.Open()
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 RichTextBox1.Clear()
+                mydataset.Clear()
+                mydatasetredo.Clear()
+                mydataTable.Clear()
+                mydatatableredo.Clear()
                 CharacterList.Items.Clear()
                 mysave = ""
                 Dim strext As String = System.IO.Path.GetExtension(OpenFileDialog1.FileName)
-                ' The check is case-sensitive, so a file ending in ".RTF" goes to the "Could not
-                ' open file." branch.
-                If strext = ".rtf" Then
+                ' The check ignores case, so a file ending in ".RTF" opens too.
+                If strext.ToLower = ".rtf" Then
                     Dim myreader As New System.IO.StreamReader(OpenFileDialog1.FileName)
                     Dim myrtfstring As String = myreader.ReadToEnd
+                    myreader.Dispose()
                     ' Files that pass checkv are read as projects with their characters and tags.
                     ' Others load as plain RTF with no tags and an empty project id.
                     If parser.checkv(myrtfstring) Then
@@ -277,7 +276,6 @@ Public Class ScreenplayToNovel
                         mysavearray(0) = ""
                         mysavearray(1) = ""
                         mysave = strsaver
-                        myreader.Dispose()
                         'get characters
                         Dim command As New OleDb.OleDbCommand(("SELECT COUNT(CharacterName) AS CharacterCount" & " FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;"), connection)
                         command.Parameters.AddWithValue("?", mysave)
@@ -306,7 +304,7 @@ Public Class ScreenplayToNovel
                             dataadapter2.Fill(mydataset2, "CharList")
                             Dim mydatatable2 As DataTable = mydataset2.Tables("CharList")
                             For Each drow As System.Data.DataRow In mydatatable2.Rows
-                                CharacterList.Items.Add(UCase(drow.Item("CharacterName")))
+                                CharacterList.Items.Add(UCase(drow.Item("CharacterName").replace("##", "'")))
                             Next
                             dataadapter2.Dispose()
                             mydataset2.Dispose()
@@ -375,26 +373,29 @@ Public Class ScreenplayToNovel
                 Else
                     MsgBox("Could not open file.")
                 End If
+                saved = True
             End If
             connection.Close()
-            ' This is set even when the dialog is cancelled.
-            saved = True
         Catch ex As Exception
+            connection.Close()
             MsgBox("Error code 1-006.  Error in Open Tool Strip menu.")
         End Try
     End Sub
     Friend Sub SaveToolStripMenuItem_onclick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
         'find randon string
+        Dim connection As New OleDb.OleDbConnection(connString)
         Try
-            Dim connection As New OleDb.OleDbConnection(connString)
             connection.Open()
+            ' The deletes below and the inserts in SaveFiles share this transaction, so a save that
+            ' fails leaves the project's stored rows as they were.
+            Dim transaction As OleDb.OleDbTransaction = connection.BeginTransaction()
             Dim mythestring As String = RandomString(13, False)
             ' An empty id means the text has never been saved as a project. A new id and file are
             ' made only in that case, and later saves reuse both.
             If mysave.Length < 1 Then
                 mysave = mythestring
                 With SaveFileDialog1
-                    .InitialDirectory = Application.ExecutablePath
+                    .InitialDirectory = Application.StartupPath
                     .DefaultExt = "rtf"
                     .FileName = "Screenplay Project"
                     .Filter = "Rich Text Files (*.rtf)|*.rtf"
@@ -418,24 +419,19 @@ Public Class ScreenplayToNovel
                 filename = SaveFileDialog1.FileName
                 mywriter.Write(myrtfstring)
                 mywriter.Dispose()
-                SaveFiles()
+                SaveFiles(connection, transaction)
             Else
 
 
-                ' These deletes and the inserts in SaveFiles run on separate connections with no
-                ' transaction. If an insert fails, the project keeps only the rows inserted before
-                ' the failure.
-                Dim command3 As New OleDb.OleDbCommand("DELETE * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ?;", connection)
+                Dim command3 As New OleDb.OleDbCommand("DELETE * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ?;", connection, transaction)
                 command3.Parameters.AddWithValue("?", mysave)
                 command3.ExecuteNonQuery()
                 command3.Dispose()
 
-                Dim command5 As New OleDb.OleDbCommand("DELETE * FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;", connection)
+                Dim command5 As New OleDb.OleDbCommand("DELETE * FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;", connection, transaction)
                 command5.Parameters.AddWithValue("?", mysave)
                 command5.ExecuteNonQuery()
                 command5.Dispose()
-                ' The connection is closed here because SaveFiles opens its own.
-                connection.Close()
                 RichTextBox1.SaveFile(filename)
 
 
@@ -447,24 +443,28 @@ Public Class ScreenplayToNovel
                 mywriter.Write(myrtfstring)
                 mywriter.Dispose()
 
-                SaveFiles()
+                SaveFiles(connection, transaction)
             End If
         Catch ex As Exception
+            ' Closing the connection rolls back what the transaction holds.
+            connection.Close()
             ' Unlike the other handlers, this one shows the raw exception text.
             MsgBox(ex.Message)
         End Try
     End Sub
-    Private Sub SaveFiles()
+    ''' <summary>
+    ''' Inserts the characters and tag rows on the caller's open connection and transaction, then
+    ''' commits it and closes the connection.
+    ''' </summary>
+    Private Sub SaveFiles(ByVal connection As OleDb.OleDbConnection, ByVal transaction As OleDb.OleDbTransaction)
         Try
-            Dim connection As New OleDb.OleDbConnection(connString)
-            connection.Open()
             ProgressBar1.Show()
             ' With Maximum 200 and Step 2, the bar fills after 100 characters and rows together.
             ' For example, 30 characters plus 40 rows reach 140. ProgressBar stops at Maximum when
             ' there are more.
             ProgressBar1.Step = 2
             For i As Integer = 0 To CharacterList.Items.Count - 1
-                Dim command3 As New OleDb.OleDbCommand("INSERT INTO tblCHARACTERS (ScreenplayToNovelID,CharacterName) VALUES (?,?);", connection)
+                Dim command3 As New OleDb.OleDbCommand("INSERT INTO tblCHARACTERS (ScreenplayToNovelID,CharacterName) VALUES (?,?);", connection, transaction)
                 command3.Parameters.AddWithValue("?", mysave)
                 ' Apostrophes in names are stored as "##", the same as the tag text.
                 command3.Parameters.AddWithValue("?", CharacterList.Items(i).replace("'", "##"))
@@ -476,7 +476,7 @@ Public Class ScreenplayToNovel
                 ' OleDb binds "?" parameters by position and ignores their names, so the
                 ' AddWithValue calls below must follow the column list exactly. Changing either
                 ' side alone shifts every value into the wrong column.
-                Dim command6 As New OleDb.OleDbCommand("INSERT INTO tblSAVE_SCREENPLAY_TO_NOVEL (ScreenplayToNovelID, TheType, TheText, TheCharacter, TheOriginal, TheLineNumber,thelinecount) VALUES (?,?,?,?,?,?,?);", connection)
+                Dim command6 As New OleDb.OleDbCommand("INSERT INTO tblSAVE_SCREENPLAY_TO_NOVEL (ScreenplayToNovelID, TheType, TheText, TheCharacter, TheOriginal, TheLineNumber,thelinecount) VALUES (?,?,?,?,?,?,?);", connection, transaction)
                 command6.Parameters.AddWithValue("?", mysave)
                 command6.Parameters.AddWithValue("?", dataRow.Item("type"))
                 command6.Parameters.AddWithValue("?", dataRow.Item("text").replace("'", "##"))
@@ -495,11 +495,15 @@ Public Class ScreenplayToNovel
                 .Hide()
                 .Value = 0
             End With
+            transaction.Commit()
             connection.Close()
             ' Only a save that completes sets saved. Reports and the screenplay or novel output
             ' depend on this flag.
             saved = True
         Catch ex As Exception
+            ' Closing the connection rolls back the deletes and inserts of this save.
+            connection.Close()
+            ProgressBar1.Hide()
             MsgBox("Error code 1-008.  Error in Save file.")
         End Try
     End Sub

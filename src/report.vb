@@ -11,13 +11,13 @@ Public Class report
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Dim mydbconn As New OleDb.OleDbConnection(ScreenplayToNovel.connString)
         Try
             RichTextBox1.Clear()
             RichTextBox1.AppendText("*Report:" & vbCrLf)
             RichTextBox1.AppendText("*******************" & vbCrLf & vbCrLf)
             Dim numberofheaders, onlyinterior, onlyexterior, numberofdescriptions, numberofdialogue, numberofsupers, numberoftransitions As Integer
             Dim headerlist As String = ""
-            Dim mydbconn As New OleDb.OleDbConnection(ScreenplayToNovel.connString)
             mydbconn.Open()
             Dim mycomhead As New OleDb.OleDbCommand("SELECT * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? ORDER BY TheLineNumber, TheLineCount ASC;", mydbconn)
             mycomhead.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
@@ -60,6 +60,7 @@ Public Class report
             mydshome.Dispose()
             mydbconn.Close()
         Catch ex As Exception
+            mydbconn.Close()
             MsgBox("Error code 7-001: Error creating report.")
         End Try
     End Sub

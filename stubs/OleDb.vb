@@ -29,6 +29,25 @@ Namespace Global.System.Data.OleDb
         Public Sub Close()
             Inner.Close()
         End Sub
+
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction(Inner.BeginTransaction())
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Closing the connection before Commit rolls the transaction back, as Jet does.
+    ''' </summary>
+    Public Class OleDbTransaction
+        Friend ReadOnly Inner As Mono.Data.Sqlite.SqliteTransaction
+
+        Friend Sub New(ByVal transaction As Mono.Data.Sqlite.SqliteTransaction)
+            Inner = transaction
+        End Sub
+
+        Public Sub Commit()
+            Inner.Commit()
+        End Sub
     End Class
 
     Public Class OleDbCommand
@@ -38,8 +57,9 @@ Namespace Global.System.Data.OleDb
         ''' <summary>
         ''' Access's "DELETE * FROM" becomes SQLite's "DELETE FROM".
         ''' </summary>
-        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, Optional ByVal transaction As OleDbTransaction = Nothing)
             Inner = New Mono.Data.Sqlite.SqliteCommand(Text.RegularExpressions.Regex.Replace(cmdText, "DELETE\s+\*\s+FROM", "DELETE FROM", Text.RegularExpressions.RegexOptions.IgnoreCase), connection.Inner)
+            If transaction IsNot Nothing Then Inner.Transaction = transaction.Inner
             Parameters = New OleDbParameterCollection(Inner)
         End Sub
 

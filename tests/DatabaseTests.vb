@@ -32,6 +32,7 @@ Public Class DatabaseTests
                    main.AddCharacterButton.PerformClick()
                    main.RichTextBox1.Select(13, 4)
                    main.AddCharacterButton.PerformClick()
+                   main.CharacterList.Items.Add("O'HARA")
                    main.RichTextBox1.Select(31, 20)
                    Ui.When(Of Global.ScreenplayToNovel.mydescriptionquestion)(Sub(f) f.AddDescription.PerformClick())
                    main.MakeDescriptionButton.PerformClick()
@@ -44,7 +45,7 @@ Public Class DatabaseTests
                    main.OpenToolStripMenuItem.PerformClick()
                    Assert.Equal(id, main.mysave)
                    Assert.Equal("Mary's dog walks in.", main.RichTextBox1.Lines(2))
-                   Assert.Equal({"MARY", "JOHN"}, main.CharacterList.Items.Cast(Of String)())
+                   Assert.Equal({"MARY", "JOHN", "O'HARA"}, main.CharacterList.Items.Cast(Of String)())
                    Dim row As DataRow = main.mydataTable.Rows.Cast(Of DataRow)().Single()
                    Assert.Equal("Desc", row("Type"))
                    Assert.Equal("Mary's dog walked in.", row("Text").ToString().Trim())
@@ -62,8 +63,15 @@ Public Class DatabaseTests
                    Using box As New RichTextBox With {.Text = "Just a story."}
                        box.SaveFile(plain)
                    End Using
+                   main.RichTextBox1.Text = "Unsaved."
                    main.CharacterList.Items.Add("MARY")
                    main.AddLineToDataSet(1, "Desc", "x", "Description", 0, "x")
+                   Ui.Choose(main.OpenFileDialog1, Nothing)
+                   main.OpenToolStripMenuItem.PerformClick()
+                   Assert.Equal("Unsaved.", main.RichTextBox1.Text)
+                   Assert.Equal(1, main.mydataTable.Rows.Count)
+                   Assert.False(main.saved)
+
                    Ui.Choose(main.OpenFileDialog1, plain)
                    main.OpenToolStripMenuItem.PerformClick()
                    Assert.Equal("Just a story.", main.RichTextBox1.Text.Trim())
@@ -103,6 +111,15 @@ Public Class DatabaseTests
                    Assert.Equal(1, main.mydataTable.Rows.Count)
                    Assert.Equal(1, main.CharacterList.Items.Count)
                    Assert.Empty(Ui.Messages)
+
+                   ' A save that fails on a row keeps the rows stored before it.
+                   main.mydataTable.Rows(0)("Original") = DBNull.Value
+                   main.SaveToolStripMenuItem.PerformClick()
+                   Assert.Equal({"Error code 1-008.  Error in Save file."}, Ui.Messages)
+                   Ui.Choose(main.OpenFileDialog1, first)
+                   main.OpenToolStripMenuItem.PerformClick()
+                   Assert.Equal("Mary walks in.", main.mydataTable.Rows(0)("Original"))
+                   Assert.Equal(1, main.CharacterList.Items.Count)
                End Sub)
     End Sub
 
@@ -110,21 +127,26 @@ Public Class DatabaseTests
     Public Sub MakeDescriptionChangesTheTenseAndWaitsForAChoice()
         Ui.Run(Sub()
                    Dim main = Ui.Start(False)
-                   main.RichTextBox1.Text = "He walks to the door and opens it." & vbLf & "She lies down."
-                   main.RichTextBox1.Select(0, 34)
+                   main.RichTextBox1.Text = "He walks to the door and nods and opens it." & vbLf & "She lies down and leaves it."
+                   main.RichTextBox1.Select(0, 43)
                    Dim text As String = Describe(main)
-                   Assert.Equal("He walked to the door and opened it.", text.Trim())
+                   Assert.Equal("He walked to the door and nodded and opened it.", text.Trim())
 
-                   main.RichTextBox1.Select(35, 14)
+                   main.RichTextBox1.Select(44, 28)
+                   Dim shown As String = ""
                    Ui.When(Of Global.ScreenplayToNovel.Description)(
                        Sub(f)
                            Assert.True(f.ChangeButton.Visible)
                            Assert.Equal("Change to: lay?", f.ChangeButton.Text)
                            Assert.Equal("Change to: lied?", f.ChangeButton2.Text)
                            f.ChangeButton2.PerformClick()
+                           shown = f.ChangeButton.Text & If(f.ChangeButton2.Visible, " " & f.ChangeButton2.Text, "")
+                           f.ChangeButton.PerformClick()
                        End Sub)
                    text = Describe(main)
-                   Assert.Equal("She lied down.", text.Trim())
+                   Assert.Equal("She lied down and left it.", text.Trim())
+                   ' "leaves" has one choice only, so the second button stays hidden.
+                   Assert.Equal("Change to: left?", shown)
                    Assert.Equal(2, main.mydataTable.Rows.Count)
                    Assert.Empty(Ui.Messages)
                End Sub)

@@ -55,6 +55,12 @@ Public Class TaggingTests
     Public Sub CreateHeaderPutsTheChosenIntOrExtBeforeTheHeaderOnTheCurrentLine()
         Ui.Run(Sub()
                    Dim main = StartOnAnEmptyLine()
+                   ' An empty header fails to paste, and records no tag.
+                   Ui.When(Of Global.ScreenplayToNovel.CreateHeader)(Sub(f) f.IncludeHeader.PerformClick())
+                   main.CreateHeader.PerformClick()
+                   Assert.Equal({"Error code 10-004: Error in creating header."}, Ui.Messages)
+                   Assert.Equal(0, main.mydataTable.Rows.Count)
+                   Ui.Messages.Clear()
                    Ui.When(Of Global.ScreenplayToNovel.CreateHeader)(
                        Sub(f)
                            f.INT_EXT.SelectedIndex = 0
