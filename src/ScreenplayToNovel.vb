@@ -1,10 +1,11 @@
 Public Class ScreenplayToNovel
     ''' <summary>
-    ''' mousedown1 and mousedown2 hold the start and length of the line last clicked. Pressing Enter
-    ''' resets the length to 0, so a new empty line passes the "create new line" checks.
+    ''' clickedlinestart and clickedlinelength hold the start and length of the line last clicked.
+    ''' Pressing Enter resets the length to 0, so a new empty line passes the "create new line"
+    ''' checks.
     ''' </summary>
-    Dim mousedown1 As Integer = 0
-    Dim mousedown2 As Integer = 0
+    Dim clickedlinestart As Integer = 0
+    Dim clickedlinelength As Integer = 0
     Friend trialversion As Boolean = True
     Dim intarraynum As Integer = 0
     Dim strNum As String = ""
@@ -38,7 +39,7 @@ Public Class ScreenplayToNovel
     ''' are keyed by ScreenplayToNovelID. The Jet 4.0 OLE DB provider only loads in a 32-bit
     ''' process.
     ''' </summary>
-    Friend connString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & (Application.StartupPath & "\stn.db.screenplay.mdb;password=;")
+    Friend connString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & (Application.StartupPath & "\stn.db.screenplay.mdb;password=;")
     ''' <summary>
     ''' Appends one tag row as the top of the undo stack, which is why Undo is enabled first.
     ''' LineNumber is the editor line and LineCount is the tag's order within that line. On failure
@@ -197,7 +198,7 @@ Public Class ScreenplayToNovel
                 mydatarow.Item("Original") = mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Original")
                 mydatarow.Item("LineCount") = mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("LineCount")
                 mydataset.Tables("ScreenplayToNovel").Rows.Add(mydatarow)
-                Dim strC As String = ""
+                Dim strcolor As String = ""
                 ' These three types put text into the editor, so redo pastes the text back. It is
                 ' upper-cased with one CRLF before and two after, and placed one character past
                 ' the start of the stored line.
@@ -207,26 +208,24 @@ Public Class ScreenplayToNovel
                     ' other type is LightBlue.
                     Select Case mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Type")
                         Case "HEADER"
-                            strC = "LightGreen"
+                            strcolor = "LightGreen"
                         Case "OUT"
-                            strC = "green"
+                            strcolor = "green"
                         Case Else
-                            strC = "yellow"
+                            strcolor = "yellow"
                     End Select
-                    Dim intsuperSize As Integer = 0
                     RichTextBox1.Select(RichTextBox1.GetFirstCharIndexFromLine(mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("LineNumber")) + 1, 0)
                     RichTextBox1.ScrollToCaret()
-                    Dim strHead As String = vbCrLf
                     ' Clipboard.SetText replaces whatever the user had on the clipboard.
-                    Clipboard.SetText(strHead & UCase(mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Text")) & vbCrLf & vbCrLf)
+                    Clipboard.SetText(vbCrLf & UCase(mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Text")) & vbCrLf & vbCrLf)
                     RichTextBox1.Paste()
 
                 ElseIf mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Type") = "Character" Then
-                    strC = "Orange"
+                    strcolor = "Orange"
                 Else
-                    strC = "LightBlue"
+                    strcolor = "LightBlue"
                 End If
-                highlighttext(mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Original"), mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("LineNumber"), strC)
+                highlighttext(mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("Original"), mydatatableredo.Rows(mydatatableredo.Rows.Count - 1).Item("LineNumber"), strcolor)
                 'update dataset
                 mydatasetredo.Tables("ScreenplayToNovelredo").Rows(mydatatableredo.Rows.Count - 1).Delete()
             Else
@@ -272,10 +271,9 @@ Public Class ScreenplayToNovel
                         filename = OpenFileDialog1.FileName
                         ' 13 must match the length passed to RandomString at save. Otherwise a
                         ' reopened file looks up rows under an id that was never written.
-                        Dim strsaver As String = Mid(mysavearray(1).Trim, 1, 13)
+                        mysave = Mid(mysavearray(1).Trim, 1, 13)
                         mysavearray(0) = ""
                         mysavearray(1) = ""
-                        mysave = strsaver
                         'get characters
                         Dim command As New OleDb.OleDbCommand(("SELECT COUNT(CharacterName) AS CharacterCount" & " FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;"), connection)
                         command.Parameters.AddWithValue("?", mysave)
@@ -342,14 +340,11 @@ Public Class ScreenplayToNovel
                             Dim dataadapter4 As New OleDb.OleDbDataAdapter
                             dataadapter4.SelectCommand = command4
                             Dim mydataset4 As New DataSet("DaterSet")
-                            Dim mydatatable4 As New DataTable("DaterTable")
                             dataadapter4.Fill(mydataset4, "Screen")
-                            mydatatable4 = mydataset4.Tables("Screen")
+                            Dim mydatatable4 As DataTable = mydataset4.Tables("Screen")
                             For Each drow As System.Data.DataRow In mydatatable4.Rows
-                                Dim correntlinecount As Integer
                                 Dim mydatarow As System.Data.DataRow = mydataset.Tables("ScreenplayToNovel").NewRow
                                 mydatarow.Item("LineNumber") = drow.Item("theLineNumber")
-                                correntlinecount = drow.Item("thelinenumber")
                                 mydatarow.Item("Type") = drow.Item("theType")
                                 ' Apostrophes are stored as "##" when saving, and this reverses it
                                 ' for Text and Original. A "##" typed by the writer also comes
@@ -382,18 +377,16 @@ Public Class ScreenplayToNovel
         End Try
     End Sub
     Friend Sub SaveToolStripMenuItem_onclick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
-        'find randon string
         Dim connection As New OleDb.OleDbConnection(connString)
         Try
             connection.Open()
             ' The deletes below and the inserts in SaveFiles share this transaction, so a save that
             ' fails leaves the project's stored rows as they were.
             Dim transaction As OleDb.OleDbTransaction = connection.BeginTransaction()
-            Dim mythestring As String = RandomString(13, False)
             ' An empty id means the text has never been saved as a project. A new id and file are
             ' made only in that case, and later saves reuse both.
             If mysave.Length < 1 Then
-                mysave = mythestring
+                mysave = RandomString(13, False)
                 With SaveFileDialog1
                     .InitialDirectory = Application.StartupPath
                     .DefaultExt = "rtf"
@@ -491,7 +484,7 @@ Public Class ScreenplayToNovel
             With ProgressBar1
                 ' The bar is forced to full, hidden, then reset to 0 so the next save starts
                 ' empty.
-                .Value = 200
+                .Value = .Maximum
                 .Hide()
                 .Value = 0
             End With
@@ -525,7 +518,7 @@ Public Class ScreenplayToNovel
     ''' This makes the 13-character project id, one character per pass starting from code 65.
     ''' lowerCase folds the result. On an exception the function returns Nothing.
     ''' </summary>
-    Public Function RandomString(ByVal size As Integer, ByVal lowerCase As [Boolean]) As String
+    Public Function RandomString(ByVal size As Integer, ByVal lowerCase As Boolean) As String
         Try
             Dim builder As New System.Text.StringBuilder
             Dim _random = New Random
@@ -570,8 +563,6 @@ Public Class ScreenplayToNovel
     ''' </summary>
     Friend Function getcharacter() As String
         Try
-            Dim mycharacterarray(CharacterList.SelectedItems.Count - 1) As String
-            Dim mycharactercount As Integer = 0
             Dim strStringhere As String = ""
             For i As Integer = 0 To CharacterList.Items.Count - 1
                 If CharacterList.GetSelected(i) Then
@@ -613,7 +604,6 @@ Public Class ScreenplayToNovel
             ProgressBar1.Hide()
             ProgressBar1.Visible = False
             ProgressBar1.Enabled = False
-            ' This must match the Value of 200 that SaveFiles sets when it finishes.
             ProgressBar1.Maximum = 200
             createcolumns()
             createcolumnsredo()
@@ -1273,11 +1263,10 @@ Public Class ScreenplayToNovel
     End Property
     Friend Sub highlighttext(ByVal texttohighlight As String, ByVal intplace As Integer, ByVal strcolor As String)
         Try
-            Dim myCompareMethod As CompareMethod = CompareMethod.Text
             Dim current As Integer = 0
             ' GetFirstCharIndexFromLine is 0-based and InStr is 1-based, so +1 starts the search at
             ' the first character of the line, line 0 included.
-            current = InStr(RichTextBox1.GetFirstCharIndexFromLine(intplace) + 1, RichTextBox1.Text, texttohighlight, myCompareMethod)
+            current = InStr(RichTextBox1.GetFirstCharIndexFromLine(intplace) + 1, RichTextBox1.Text, texttohighlight, CompareMethod.Text)
             ' A miss leaves the text unchanged and reports nothing.
             If current > 0 Then
                 With RichTextBox1
@@ -1295,9 +1284,6 @@ Public Class ScreenplayToNovel
         End Try
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim current As Integer = mydataTable.Rows(ComboBox1.SelectedIndex).Item("LineNumber")
-        Dim myCompareMethod As CompareMethod = CompareMethod.Text
-        Dim strFound As String = ""
         Dim myline As Integer = 0
         ' ComboCount maps a ComboBox1 index back to a header's line number.
         For Each drow As System.Data.DataRow In myComboTable.Rows
@@ -1323,8 +1309,7 @@ Public Class ScreenplayToNovel
             .Columns.Add(column3)
         End With
     End Sub
-    Private Sub createcomboxer()
-        Dim lessman As Boolean = False
+    Private Sub createcomboitems()
         For Each drow As System.Data.DataRow In mydataTable.Rows
             If drow.Item("Type") = "HEADER" Then
                 Dim mynewdatarow As System.Data.DataRow = myComboDataSet.Tables("COMBO").NewRow
@@ -1345,13 +1330,13 @@ Public Class ScreenplayToNovel
     ''' </summary>
     Private Sub trans_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If RichTextBox1.CanSelect Then
-            RichTextBox1.Select(mousedown1, mousedown2)
+            RichTextBox1.Select(clickedlinestart, clickedlinelength)
             If RichTextBox1.SelectedText.Length > 0 Then
                 RichTextBox1.DeselectAll()
                 MsgBox("Please create new line to insert transition out.")
             Else
                 RichTextBox1.DeselectAll()
-                checkdataset()
+                countlinetags()
                 transition_out.ShowDialog()
             End If
         End If
@@ -1379,7 +1364,7 @@ Public Class ScreenplayToNovel
                 MsgBox("Please select less than 2000 characters of dialogue.")
                 Exit Sub
             End If
-            checkdataset()
+            countlinetags()
             Dialogue.ShowDialog()
         End If
     End Sub
@@ -1409,10 +1394,10 @@ Public Class ScreenplayToNovel
         End If
         ' A new line is empty, so its length is set to 0 for the header and transition checks.
         If e.KeyCode = Keys.Enter Then
-            mousedown2 = 0
+            clickedlinelength = 0
         End If
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddCharacterButton.Click
+    Private Sub AddCharacterButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddCharacterButton.Click
         If RichTextBox1.SelectedText.Length < 1 Then
             MsgBox("Please choose a character.")
         Else
@@ -1431,7 +1416,7 @@ Public Class ScreenplayToNovel
             MsgBox("Please select text to include in your description.")
             Exit Sub
         End If
-        checkdataset()
+        countlinetags()
         Description.ShowDialog()
     End Sub
     Private Sub MakeScreenplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeScreenplay.Click
@@ -1455,23 +1440,23 @@ Public Class ScreenplayToNovel
         Dim line As Integer = s.GetLineFromCharIndex(charIndex) 'find line from char inddex
         Dim startIndex As Integer = s.GetFirstCharIndexFromLine(line) 'find char index of start of line
         Dim endIndex As Integer = s.GetFirstCharIndexFromLine(line + 1) - 1 ' find char index of nex line and minus one
-        mousedown1 = startIndex
-        mousedown2 = endIndex - startIndex
+        clickedlinestart = startIndex
+        clickedlinelength = endIndex - startIndex
     End Sub
     Private Sub CreateChapter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If RichTextBox1.CanSelect Then
-            RichTextBox1.Select(mousedown1, mousedown2)
+            RichTextBox1.Select(clickedlinestart, clickedlinelength)
             If RichTextBox1.SelectedText.Length > 0 Then
                 RichTextBox1.DeselectAll()
                 MsgBox("Please create new line to insert header.")
             Else
                 RichTextBox1.DeselectAll()
-                checkdataset()
+                countlinetags()
                 My.Forms.CreateHeader.ShowDialog()
             End If
         End If
     End Sub
-    Private Sub checkdataset()
+    Private Sub countlinetags()
         Dim intlinecount As Integer = 0
         For Each drow As System.Data.DataRow In mydataTable.Rows
             If drow.Item("LineNumber") = RichTextBox1.GetLineFromCharIndex(RichTextBox1.GetFirstCharIndexOfCurrentLine) Then
@@ -1481,7 +1466,7 @@ Public Class ScreenplayToNovel
         Me.intLineCount = intlinecount + 1
     End Sub
     Private Sub createsuper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles createsuper.Click
-        checkdataset()
+        countlinetags()
         My.Forms.createsuper.ShowDialog()
     End Sub
     Private Sub ReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportToolStripMenuItem.Click
@@ -1513,12 +1498,12 @@ Public Class ScreenplayToNovel
         End If
     End Sub
     Private Sub CreateHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateHeader.Click
-        checkdataset()
+        countlinetags()
         My.Forms.CreateHeader.INT_EXT.ClearSelected()
         My.Forms.CreateHeader.ShowDialog()
     End Sub
     Private Sub trans_out_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trans_out.Click
-        checkdataset()
+        countlinetags()
         transition_out.ShowDialog()
     End Sub
     ''' <summary>
