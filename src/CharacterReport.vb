@@ -24,7 +24,7 @@ Public Class CharacterReport
             mydbconn.Open()
             ' Sorting by line number lists the cast in order of first appearance.
             Dim mycomhead As New OleDbCommand("SELECT * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? ORDER BY THELINENUMBER ASC;", mydbconn)
-            mycomhead.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
+            mycomhead.Parameters.AddWithValue("?", ScreenplayToNovel.projectid)
             Dim mydahead As New OleDbDataAdapter
 
             mydahead.SelectCommand = mycomhead
@@ -121,7 +121,7 @@ Public Class CharacterReport
             mycom4.Dispose()
 
             Dim mycom1 As New OleDbCommand("SELECT DISTINCT(TheCharacter) FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? AND THETYPE = 'Character';", mydbconn)
-            mycom1.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
+            mycom1.Parameters.AddWithValue("?", ScreenplayToNovel.projectid)
             Dim mydas1 As New OleDbDataAdapter
 
             mydas1.SelectCommand = mycom1
@@ -134,7 +134,7 @@ Public Class CharacterReport
             For Each row1 As DataRow In mydthead1.Rows
                 ' This counts words in TheText of every row for this character, whatever its type.
                 Dim mycom3 As New OleDbCommand("SELECT * FROM (tblSAVE_SCREENPLAY_TO_NOVEL) WHERE ScreenplayToNovelID=? And TheCharacter=?;", mydbconn)
-                mycom3.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
+                mycom3.Parameters.AddWithValue("?", ScreenplayToNovel.projectid)
                 mycom3.Parameters.AddWithValue("?", row1("TheCharacter").trim)
                 Dim mydas3 As New OleDbDataAdapter
 
@@ -155,7 +155,7 @@ Public Class CharacterReport
                 Dim mycom2 As New OleDbCommand("INSERT INTO tblSAVE_REPORT_TEMP (TheCharacter,TheCount,ScreenplayToNovelID) VALUES (?,?,?);", mydbconn)
                 mycom2.Parameters.AddWithValue("?", row1("TheCharacter"))
                 mycom2.Parameters.AddWithValue("?", sum1)
-                mycom2.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
+                mycom2.Parameters.AddWithValue("?", ScreenplayToNovel.projectid)
                 mycom2.ExecuteNonQuery()
                 ' This resets the total so the next character's count does not include this one.
                 sum1 = 0
@@ -167,7 +167,7 @@ Public Class CharacterReport
             Next
 
             Dim mycom As New OleDbCommand("SELECT * FROM tblSAVE_REPORT_TEMP WHERE ScreenplayToNovelID = ? ORDER BY TheCount DESC;", mydbconn)
-            mycom.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
+            mycom.Parameters.AddWithValue("?", ScreenplayToNovel.projectid)
             Dim mydas As New OleDbDataAdapter
 
             mydas.SelectCommand = mycom

@@ -20,8 +20,8 @@ Public Class Novel
             myCommand = New OleDb.OleDbCommand("SELECT * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? ORDER BY TheLineNumber, " & _
             "thelinecount ASC;", myConnection)   'SQL statement
             ' OleDb binds "?" placeholders by position, not by name, so this must stay the only
-            ' parameter, in this order. A Nothing save key is sent as an empty string.
-            myCommand.Parameters.AddWithValue("ScreenplayToNovelID", If(ScreenplayToNovel.mysave, ""))
+            ' parameter, in this order. A Nothing project id is sent as an empty string.
+            myCommand.Parameters.AddWithValue("ScreenplayToNovelID", If(ScreenplayToNovel.projectid, ""))
             MyDataAdapter = New OleDb.OleDbDataAdapter        'Create the MyDataAdapter
             MyDataAdapter.SelectCommand = myCommand
             myDataSet = New DataSet("DaterSet")             'Create the myDataSet

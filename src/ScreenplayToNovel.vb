@@ -22,7 +22,7 @@ Public Class ScreenplayToNovel
     ''' This is the 13-character project id that links the RTF file to its rows in the database. An
     ''' empty value means the file is not yet a project.
     ''' </summary>
-    Friend mysave As String = ""
+    Friend projectid As String = ""
     Dim mysavedir As String = ""
     Friend mydatasetredo As New System.Data.DataSet("NewDataSetRedo")
     Friend mydatatableredo As New System.Data.DataTable("ScreenplayToNovelRedo")
@@ -252,7 +252,7 @@ Public Class ScreenplayToNovel
                 mydataTable.Clear()
                 mydatatableredo.Clear()
                 CharacterList.Items.Clear()
-                mysave = ""
+                projectid = ""
                 Dim strext As String = System.IO.Path.GetExtension(OpenFileDialog1.FileName)
                 ' The check ignores case, so a file ending in ".RTF" opens too.
                 If strext.ToLower = ".rtf" Then
@@ -271,12 +271,12 @@ Public Class ScreenplayToNovel
                         filename = OpenFileDialog1.FileName
                         ' 13 must match the length passed to RandomString at save. Otherwise a
                         ' reopened file looks up rows under an id that was never written.
-                        mysave = Mid(mysavearray(1).Trim, 1, 13)
+                        projectid = Mid(mysavearray(1).Trim, 1, 13)
                         mysavearray(0) = ""
                         mysavearray(1) = ""
                         'get characters
                         Dim command As New OleDb.OleDbCommand(("SELECT COUNT(CharacterName) AS CharacterCount" & " FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;"), connection)
-                        command.Parameters.AddWithValue("?", mysave)
+                        command.Parameters.AddWithValue("?", projectid)
                         Dim dataadapter1 As New OleDb.OleDbDataAdapter
                         dataadapter1.SelectCommand = command
                         Dim mydataset1 As New DataSet
@@ -295,7 +295,7 @@ Public Class ScreenplayToNovel
                         mydataset1.Dispose()
                         If boolhasrecords Then
                             Dim command1 As New OleDb.OleDbCommand(("SELECT *" & " FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;"), connection)
-                            command1.Parameters.AddWithValue("?", mysave)
+                            command1.Parameters.AddWithValue("?", projectid)
                             Dim dataadapter2 As New OleDb.OleDbDataAdapter
                             dataadapter2.SelectCommand = command1
                             Dim mydataset2 As New DataSet
@@ -314,7 +314,7 @@ Public Class ScreenplayToNovel
                         mydataset.Clear()
                         'get screenplay - only if there is a screenplay there.
                         Dim command2 As New OleDb.OleDbCommand(("SELECT COUNT(TheLineNumber)" & " AS LineCount FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ?;"), connection)
-                        command2.Parameters.AddWithValue("?", mysave)
+                        command2.Parameters.AddWithValue("?", projectid)
                         Dim dataadapter3 As New OleDb.OleDbDataAdapter
                         dataadapter3.SelectCommand = command2
                         Dim mydataset3 As New DataSet
@@ -336,7 +336,7 @@ Public Class ScreenplayToNovel
                             ' After a reopen, undo therefore removes the tag that sits lowest in
                             ' the text, not the tag that was made last.
                             Dim command4 As New OleDb.OleDbCommand("SELECT * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? ORDER BY TheLineNumber, thelinecount ASC;", connection)
-                            command4.Parameters.AddWithValue("?", mysave)
+                            command4.Parameters.AddWithValue("?", projectid)
                             Dim dataadapter4 As New OleDb.OleDbDataAdapter
                             dataadapter4.SelectCommand = command4
                             Dim mydataset4 As New DataSet("DaterSet")
@@ -385,8 +385,8 @@ Public Class ScreenplayToNovel
             Dim transaction As OleDb.OleDbTransaction = connection.BeginTransaction()
             ' An empty id means the text has never been saved as a project. A new id and file are
             ' made only in that case, and later saves reuse both.
-            If mysave.Length < 1 Then
-                mysave = RandomString(13, False)
+            If projectid.Length < 1 Then
+                projectid = RandomString(13, False)
                 With SaveFileDialog1
                     .InitialDirectory = Application.StartupPath
                     .DefaultExt = "rtf"
@@ -395,7 +395,7 @@ Public Class ScreenplayToNovel
                     If .ShowDialog() <> Windows.Forms.DialogResult.OK Then
                         ' After a cancel the id is cleared again, so the next save asks for a file
                         ' once more.
-                        mysave = ""
+                        projectid = ""
                         connection.Close()
                         Exit Sub
                     End If
@@ -407,7 +407,7 @@ Public Class ScreenplayToNovel
                 myreader.Dispose()
                 ' The id marker is appended after RichTextBox.SaveFile has written the file. Open
                 ' looks for this marker to find the project's rows.
-                myrtfstring = myrtfstring & "{\v 8976" & mysave & "}"
+                myrtfstring = myrtfstring & "{\v 8976" & projectid & "}"
                 Dim mywriter As New System.IO.StreamWriter(SaveFileDialog1.FileName)
                 filename = SaveFileDialog1.FileName
                 mywriter.Write(myrtfstring)
@@ -417,12 +417,12 @@ Public Class ScreenplayToNovel
 
 
                 Dim command3 As New OleDb.OleDbCommand("DELETE * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ?;", connection, transaction)
-                command3.Parameters.AddWithValue("?", mysave)
+                command3.Parameters.AddWithValue("?", projectid)
                 command3.ExecuteNonQuery()
                 command3.Dispose()
 
                 Dim command5 As New OleDb.OleDbCommand("DELETE * FROM tblCHARACTERS WHERE ScreenplayToNovelID = ?;", connection, transaction)
-                command5.Parameters.AddWithValue("?", mysave)
+                command5.Parameters.AddWithValue("?", projectid)
                 command5.ExecuteNonQuery()
                 command5.Dispose()
                 RichTextBox1.SaveFile(filename)
@@ -431,7 +431,7 @@ Public Class ScreenplayToNovel
                 Dim myreader As New System.IO.StreamReader(filename)
                 Dim myrtfstring As String = myreader.ReadToEnd
                 myreader.Dispose()
-                myrtfstring = myrtfstring & "{\v 8976" & mysave & "}"
+                myrtfstring = myrtfstring & "{\v 8976" & projectid & "}"
                 Dim mywriter As New System.IO.StreamWriter(filename)
                 mywriter.Write(myrtfstring)
                 mywriter.Dispose()
@@ -458,7 +458,7 @@ Public Class ScreenplayToNovel
             ProgressBar1.Step = 2
             For i As Integer = 0 To CharacterList.Items.Count - 1
                 Dim command3 As New OleDb.OleDbCommand("INSERT INTO tblCHARACTERS (ScreenplayToNovelID,CharacterName) VALUES (?,?);", connection, transaction)
-                command3.Parameters.AddWithValue("?", mysave)
+                command3.Parameters.AddWithValue("?", projectid)
                 ' Apostrophes in names are stored as "##", the same as the tag text.
                 command3.Parameters.AddWithValue("?", CharacterList.Items(i).replace("'", "##"))
                 command3.ExecuteNonQuery()
@@ -470,7 +470,7 @@ Public Class ScreenplayToNovel
                 ' AddWithValue calls below must follow the column list exactly. Changing either
                 ' side alone shifts every value into the wrong column.
                 Dim command6 As New OleDb.OleDbCommand("INSERT INTO tblSAVE_SCREENPLAY_TO_NOVEL (ScreenplayToNovelID, TheType, TheText, TheCharacter, TheOriginal, TheLineNumber,thelinecount) VALUES (?,?,?,?,?,?,?);", connection, transaction)
-                command6.Parameters.AddWithValue("?", mysave)
+                command6.Parameters.AddWithValue("?", projectid)
                 command6.Parameters.AddWithValue("?", dataRow.Item("type"))
                 command6.Parameters.AddWithValue("?", dataRow.Item("text").replace("'", "##"))
                 command6.Parameters.AddWithValue("?", dataRow.Item("character").replace("'", "##"))
@@ -1562,7 +1562,7 @@ Public Class ScreenplayToNovel
     ''' file. Rows under the old id stay in the database.
     ''' </summary>
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
-        mysave = ""
+        projectid = ""
         SaveToolStripMenuItem_onclick(sender, e)
     End Sub
     Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
@@ -1576,7 +1576,7 @@ Public Class ScreenplayToNovel
             mydatasetredo.Clear()
             mydataTable.Clear()
             mydatatableredo.Clear()
-            mysave = ""
+            projectid = ""
         End If
     End Sub
 End Class

@@ -20,7 +20,7 @@ Public Class report
             Dim headerlist As String = ""
             mydbconn.Open()
             Dim mycomhead As New OleDb.OleDbCommand("SELECT * FROM tblSAVE_SCREENPLAY_TO_NOVEL WHERE ScreenplayToNovelID = ? ORDER BY TheLineNumber, TheLineCount ASC;", mydbconn)
-            mycomhead.Parameters.AddWithValue("?", ScreenplayToNovel.mysave)
+            mycomhead.Parameters.AddWithValue("?", ScreenplayToNovel.projectid)
             Dim mydahead As New OleDb.OleDbDataAdapter
             mydahead.SelectCommand = mycomhead
             Dim mydshome As New DataSet("DaterSet")

@@ -37,13 +37,13 @@ Public Class DatabaseTests
                    Ui.When(Of Global.ScreenplayToNovel.mydescriptionquestion)(Sub(f) f.AddDescription.PerformClick())
                    main.MakeDescriptionButton.PerformClick()
                    Dim path As String = Ui.Save(main, "project.rtf")
-                   Dim id As String = main.mysave
+                   Dim id As String = main.projectid
                    main.CloseToolStripMenuItem.PerformClick()
                    Assert.Equal("", main.RichTextBox1.Text)
 
                    Ui.Choose(main.OpenFileDialog1, path)
                    main.OpenToolStripMenuItem.PerformClick()
-                   Assert.Equal(id, main.mysave)
+                   Assert.Equal(id, main.projectid)
                    Assert.Equal("Mary's dog walks in.", main.RichTextBox1.Lines(2))
                    Assert.Equal({"MARY", "JOHN", "O'HARA"}, main.CharacterList.Items.Cast(Of String)())
                    Dim row As DataRow = main.mydataTable.Rows.Cast(Of DataRow)().Single()
@@ -75,7 +75,7 @@ Public Class DatabaseTests
                    Ui.Choose(main.OpenFileDialog1, plain)
                    main.OpenToolStripMenuItem.PerformClick()
                    Assert.Equal("Just a story.", main.RichTextBox1.Text.Trim())
-                   Assert.Equal("", main.mysave)
+                   Assert.Equal("", main.projectid)
                    Assert.Equal(0, main.mydataTable.Rows.Count)
                    Assert.Equal(0, main.CharacterList.Items.Count)
                    Assert.Empty(Ui.Messages)
@@ -97,17 +97,17 @@ Public Class DatabaseTests
                    main.CharacterList.Items.Add("MARY")
                    main.AddLineToDataSet(1, "Desc", "Mary walked in.", "Description", 0, "Mary walks in.")
                    Dim first As String = Ui.Save(main, "first.rtf")
-                   Dim firstid As String = main.mysave
+                   Dim firstid As String = main.projectid
                    main.SaveToolStripMenuItem.PerformClick()
                    Dim second As String = IO.Path.Combine(Ui.Folder, "second.rtf")
                    Ui.Choose(main.SaveFileDialog1, second)
                    main.SaveAsToolStripMenuItem.PerformClick()
-                   Assert.NotEqual(firstid, main.mysave)
-                   Assert.Contains("{\v 8976" & main.mysave & "}", IO.File.ReadAllText(second))
+                   Assert.NotEqual(firstid, main.projectid)
+                   Assert.Contains("{\v 8976" & main.projectid & "}", IO.File.ReadAllText(second))
 
                    Ui.Choose(main.OpenFileDialog1, first)
                    main.OpenToolStripMenuItem.PerformClick()
-                   Assert.Equal(firstid, main.mysave)
+                   Assert.Equal(firstid, main.projectid)
                    Assert.Equal(1, main.mydataTable.Rows.Count)
                    Assert.Equal(1, main.CharacterList.Items.Count)
                    Assert.Empty(Ui.Messages)
