@@ -65,7 +65,7 @@ Public Class Description
             mypresenttext2 = ""
             mypasttext = ""
         Catch ex As Exception
-            MsgBox("Error code 5-001: Error in adding a line.") 'dev
+            MsgBox("Error code 5-001: Error in adding a line.")
         End Try
 
     End Sub
@@ -202,7 +202,7 @@ Public Class Description
             Next i
 
         Catch ex As Exception
-            MsgBox("Error code 5-002: Error in processing description.") 'dev
+            MsgBox("Error code 5-002: Error in processing description.")
         End Try
 
     End Sub
@@ -255,50 +255,47 @@ Public Class Description
             New System.Data.OleDb.OleDbConnection(ScreenplayToNovel.connString)
             Try
 
-                ' bye pass if there's a ' in the word
+                ' bypass if there's a ' in the word
                 If dataquerystring.Contains("'") Or dataquerystring = " " Then
-                    If dataquerystring = " " Then GoTo gotobyepass
+                    If dataquerystring = " " Then GoTo bypass
                     addline(dataquerystring, "")
-                    GoTo gotobyepass
+                    GoTo bypass
                 End If
 
                 ' The first character is compared case-sensitively with this list. Only words
                 ' starting with a listed lowercase letter are looked up; all others go through
                 ' unchanged.
-                Dim myarray() As String = {"a", "b", "c", "d", "e", "f", "g", _
+                Dim letters() As String = {"a", "b", "c", "d", "e", "f", "g", _
                                            "h", "i", "j", "k", "l", "m", "n", _
                                            "o", "p", "q", "r", "s", "t", "u", _
                                            "v", "w", "x", "y", "z"}
 
-                Dim myvariable As String = Mid(dataquerystring, 1, 1)
-                Dim mytestvar As String = ""
-                Dim isexcluded As Boolean = False
+                Dim firstletter As String = Mid(dataquerystring, 1, 1)
+                Dim letter As String = ""
+                Dim islookedup As Boolean = False
 
-                For Each mytestvar In myarray
-                    If mytestvar = myvariable Then
-                        isexcluded = True
+                For Each letter In letters
+                    If letter = firstletter Then
+                        islookedup = True
                         Exit For
                     End If
                 Next
 
-                If isexcluded Then
-                    Dim pastcol As String
-                    Dim plcol As String
+                If islookedup Then
+                    Dim resultcol As String
                     Dim mystructure As String = ""
                     ' bchoice picks the direction: False queries ALPHA_<letter> matching the
                     ' Plural column, True queries ALPHA_<letter>_NOVEL matching Past. For example,
                     ' "walks" with bchoice False queries ALPHA_W. The table name comes only from
                     ' the fixed letter list, and the word is passed as a parameter.
                     If ScreenplayOrNovel.bchoice = False Then
-                        pastcol = "past"
-                        plcol = "past"
+                        resultcol = "past"
                         mystructure = "SELECT Past,YesNo,Plural From ALPHA_" + _
-                        myvariable.ToUpper + " WHERE plural = ?;"
+                        firstletter.ToUpper + " WHERE plural = ?;"
                     Else
-                        pastcol = "plural"
-                        plcol = "plural"
+                        resultcol = "plural"
                         mystructure = "SELECT Past,YesNo,Plural From ALPHA_" + _
-                        myvariable.ToUpper + "_NOVEL WHERE Past = ?;"
+                        firstletter.ToUpper + "_NOVEL WHERE Past = ?;"
                     End If
 
                     Dim mycmd1 As System.Data.OleDb.OleDbCommand
@@ -319,7 +316,7 @@ Public Class Description
                     myAdapter1.Fill(dataSet1, "Screen")
 
                     Dim Table1 As System.Data.DataTable
-                    Dim datare As System.Data.DataRow
+                    Dim row As System.Data.DataRow
 
                     Table1 = dataSet1.Tables("Screen")
 
@@ -328,24 +325,24 @@ Public Class Description
                     ' second "Y" row, found while mypresenttext is set, fills mypresenttext2 and
                     ' ends the loop. A non-"Y" row is applied at once without asking: its value is
                     ' appended, the word is marked LightBlue, and the method returns False.
-                    For Each datare In Table1.Rows()
+                    For Each row In Table1.Rows()
 
                         boolAdd = False
-                        If datare("YesNo") = "Y" Then
+                        If row("YesNo") = "Y" Then
                             boolreturn = True
                             If Me.mypresenttext.Length > 0 Then
-                                Me.mypresenttext2 = datare(pastcol)
-                                Me.ChangeButton2.Text = "Change to: " & datare(pastcol) & "?"
+                                Me.mypresenttext2 = row(resultcol)
+                                Me.ChangeButton2.Text = "Change to: " & row(resultcol) & "?"
                                 Exit For
                             Else
-                                Me.mypresenttext = datare(plcol)
-                                Me.ChangeButton.Text = "Change to: " & datare(pastcol) & "?"
+                                Me.mypresenttext = row(resultcol)
+                                Me.ChangeButton.Text = "Change to: " & row(resultcol) & "?"
                                 Me.mypasttext = dataquerystring
                             End If
 
                         Else
 
-                            addline(datare(pastcol), "")
+                            addline(row(resultcol), "")
                             highlighttext(dataquerystring, theplace, "LightBlue")
                             boolreturn = False
                             isblue = True
@@ -366,7 +363,7 @@ Public Class Description
 
 ' Jump target for the apostrophe and single-space cases, which skip both the query and the
 ' unchanged append below.
-gotobyepass:
+bypass:
 
             Catch ex As Exception
                 myconnection.Close()
@@ -390,8 +387,7 @@ gotobyepass:
                              ByVal strcolor As String)
 
         Try
-            Dim mycompare As Microsoft.VisualBasic.CompareMethod = CompareMethod.Text
-            Dim myposition As Integer = InStr(lineposition + 1, Me.RichTextBox1.Text, texttohighlight, mycompare)
+            Dim myposition As Integer = InStr(lineposition + 1, Me.RichTextBox1.Text, texttohighlight, CompareMethod.Text)
 
             ' No match found, display appropriate error message
             If myposition <= 0 Then
@@ -428,7 +424,7 @@ gotobyepass:
             End If
 
         Catch ex As Exception
-            MsgBox("Error code 5-005: Highlight function.") 'dev
+            MsgBox("Error code 5-005: Highlight function.")
         End Try
 
     End Sub
@@ -470,8 +466,7 @@ gotobyepass:
             Me.RichTextBox1.Clear()
             ' clean rich text box
 
-            Dim selectedrtf As String = ScreenplayToNovel.RichTextBox1.SelectedRtf
-            Me.RichTextBox1.Rtf = selectedrtf
+            Me.RichTextBox1.Rtf = ScreenplayToNovel.RichTextBox1.SelectedRtf
 
             Dim mystring As String = ""
 
