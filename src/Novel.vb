@@ -5,7 +5,6 @@ Public Class Novel
     Dim strRepeatedname(0) As String
     Public Sub loader()
 
-        Dim strErrorMessage As String          'Hold message if error occurs
         Dim myConnection As OleDb.OleDbConnection   'Connection object
         Dim myDataSet As DataSet                    'Dataset object 
         Dim MyDataTab As DataTable                  'DataTable object
@@ -25,7 +24,6 @@ Public Class Novel
             MyDataAdapter = New OleDb.OleDbDataAdapter        'Create the MyDataAdapter
             MyDataAdapter.SelectCommand = myCommand
             myDataSet = New DataSet("DaterSet")             'Create the myDataSet
-            MyDataTab = New DataTable("DaterTable")  'Create the MyDataTab to hold the dataset
 
             ' Fill opens and closes the connection itself when it is closed.
             MyDataAdapter.Fill(myDataSet, "Screen")  'Extract the dataset from myDataAdapter
@@ -96,13 +94,13 @@ Public Class Novel
                         Case "Character"
                             ' Character names are indented 25 spaces, and their dialogue is
                             ' wrapped at 24 columns with a 12-space indent.
-                            ScreenplayT.AppendText(vbnamespacefunction("N") & UCase(MyDataRow("TheCharacter").replace("##", "'")) & vbNewLine)
+                            ScreenplayT.AppendText(indentspaces("N") & UCase(MyDataRow("TheCharacter").replace("##", "'")) & vbNewLine)
                             Call assemblelines(MyDataRow("TheText").replace("##", "'") & vbNewLine & vbNewLine, False)
                         Case "HEADER"
                             ScreenplayT.AppendText(UCase(MyDataRow("TheText").replace("##", "'")) & vbNewLine & vbNewLine)
                         Case "OUT"
                             ' "0" here is the digit zero. OUT rows get a 44-space indent.
-                            ScreenplayT.AppendText(vbnamespacefunction("0") & UCase(MyDataRow("TheText").replace("##", "'")) & vbNewLine & vbNewLine)
+                            ScreenplayT.AppendText(indentspaces("0") & UCase(MyDataRow("TheText").replace("##", "'")) & vbNewLine & vbNewLine)
                         Case Else
                             Call assemblelines(MyDataRow("TheText").replace("##", "'").trim & vbNewLine, True)
                     End Select
@@ -159,7 +157,7 @@ Public Class Novel
             End If
             For Z = 0 To UBound(strArray)
                 If Z = 0 And Not isDescription Then
-                    strtemp = vbnamespacefunction("D")
+                    strtemp = indentspaces("D")
                 End If
                 If Y + strArray(Z).Length > W Then
                     ScreenplayT.AppendText(strtemp & vbCrLf)
@@ -167,7 +165,7 @@ Public Class Novel
                     If isDescription Then
                         strtemp = strArray(Z) & " "
                     Else
-                        strtemp = vbnamespacefunction("D") & strArray(Z) & " "
+                        strtemp = indentspaces("D") & strArray(Z) & " "
                     End If
                     Y = strArray(Z).Length + 1
                     If Z = UBound(strArray) Then
@@ -195,7 +193,7 @@ Public Class Novel
     ''' <summary>
     ''' Returns X spaces: 25 for "N", 44 for "0", and 12 for anything else.
     ''' </summary>
-    Private Function vbnamespacefunction(ByVal strtype As String) As String
+    Private Function indentspaces(ByVal strtype As String) As String
         Dim str As String = "", X As Integer = 0
         Try
 
@@ -215,7 +213,7 @@ Public Class Novel
         End Try
 
     End Function
-    Private Sub screenplay_formclosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub Novel_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
         ' Clears the chosen style and the speaker list so the next load starts fresh.
         Style.Styles.ClearSelected()
@@ -247,7 +245,7 @@ Public Class Novel
         loader()
     End Sub
 
-    Private Sub screenplay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Novel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strRepeatedname(0) = ""
         loader()
     End Sub
@@ -265,7 +263,6 @@ Public Class Novel
     Private Function AssembleName(ByVal strTheName As String) As String
 
         Dim strArray() As String = Split(strTheName, " "), Z As Integer, strtemp As String = "", strChar As String = "", strValue As String = ""
-        strChar = ""
         For Z = 0 To UBound(strArray)
             strChar = Mid(strArray(Z), 1, 1).ToUpper
             strValue = Mid(strArray(Z), 2).ToLower
