@@ -1,18 +1,11 @@
-Imports System
 Imports System.Text.RegularExpressions
-Imports System.Linq
-Imports System.Data
-Imports System.Data.OleDb
-Imports System.Windows.Forms
-Imports System.Security.Cryptography
-Imports System.ComponentModel
 
 Public Class ParsingClass
-    Function checkv(ByVal strString As String) As String
+    Function checkprojectid(ByVal strString As String) As Boolean
         Return strString.Contains("{\v 8976")
 
     End Function
-    Function replacequote(ByVal strString) As String
+    Function replacequote(ByVal strString As String) As String
         Dim strWord As String
         strWord = Regex.Replace(strString, """", "", RegexOptions.IgnoreCase)
 

@@ -259,9 +259,9 @@ Public Class ScreenplayToNovel
                     Dim myreader As New System.IO.StreamReader(OpenFileDialog1.FileName)
                     Dim myrtfstring As String = myreader.ReadToEnd
                     myreader.Dispose()
-                    ' Files that pass checkv are read as projects with their characters and tags.
-                    ' Others load as plain RTF with no tags and an empty project id.
-                    If parser.checkv(myrtfstring) Then
+                    ' Files that pass checkprojectid are read as projects with their characters and
+                    ' tags. Others load as plain RTF with no tags and an empty project id.
+                    If parser.checkprojectid(myrtfstring) Then
                         ' A project file ends with a hidden RTF group "{\v 8976" plus the project
                         ' id, which the save path appends. Splitting on that marker and keeping
                         ' the first 13 characters of the second piece recovers the id. For
