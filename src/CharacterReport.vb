@@ -19,7 +19,7 @@ Public Class CharacterReport
             ' This count comes from CharacterList's items, while the later count comes from saved
             ' lines, so the two can differ.
             RichTextBox1.AppendText("Number of Characters: " & ScreenplayToNovel.CharacterList.Items.Count & vbCrLf & vbCrLf)
-            Dim onlydialogue, onlyexterior, onlyinterior, numberofwords, numberofwordsinparenthetical, wordtotal As Integer
+            Dim numberofdescriptionwords, onlyexterior, onlyinterior, numberofwords, otherheaders, wordtotal As Integer
             Dim characterlist As String
             mydbconn.Open()
             ' Sorting by line number lists the cast in order of first appearance.
@@ -28,17 +28,16 @@ Public Class CharacterReport
             Dim mydahead As New OleDbDataAdapter
 
             mydahead.SelectCommand = mycomhead
-            Dim mydshome As New DataSet("DaterSet")
-            Dim mydthead As New DataTable("DaterTable")
-            mydahead.Fill(mydshome, "Screen")
+            Dim mydshead As New DataSet("DaterSet")
+            mydahead.Fill(mydshead, "Screen")
 
-            mydthead = mydshome.Tables("Screen")
+            Dim mydthead As DataTable = mydshead.Tables("Screen")
             onlyinterior = 0
             onlyexterior = 0
-            onlydialogue = 0
+            numberofdescriptionwords = 0
             wordtotal = 0
             numberofwords = 0
-            numberofwordsinparenthetical = 0
+            otherheaders = 0
             ' Index 0 holds an empty placeholder, so UBound(characters) equals the number of
             ' distinct names found, and the listing loop below skips index 0.
             Dim characters(0) As String
@@ -54,24 +53,24 @@ Public Class CharacterReport
                             If row("thetext").Contains("INT.") Then
                                 onlyinterior = onlyinterior + 1
                             Else
-                                numberofwordsinparenthetical = numberofwordsinparenthetical + 1
+                                otherheaders = otherheaders + 1
                             End If
                         End If
                     Case "Desc"
-                        Dim series() As String
-                        series = Split(row("thetext"), " ")
-                        For i = 0 To UBound(series)
-                            onlydialogue = onlydialogue + 1
+                        Dim words() As String
+                        words = Split(row("thetext"), " ")
+                        For i = 0 To UBound(words)
+                            numberofdescriptionwords = numberofdescriptionwords + 1
                         Next
                     Case "Character"
-                        Dim sores() As String
-                        sores = Split(row("thetext"), " ")
+                        Dim dialoguewords() As String
+                        dialoguewords = Split(row("thetext"), " ")
                         Dim duplicate As Boolean = False
 
                         ' The names are compared untrimmed, so names that differ only in padding
                         ' are listed twice, although the listing trims them.
-                        For Each word2 As String In characters
-                            If row("thecharacter") = word2 Then
+                        For Each listedname As String In characters
+                            If row("thecharacter") = listedname Then
                                 duplicate = True
                                 Exit For
                             End If
@@ -83,7 +82,7 @@ Public Class CharacterReport
                         End If
                         ' Split on single spaces counts empty pieces too, so "Hi  there" with two
                         ' spaces counts as 3 words.
-                        For i = 0 To UBound(sores)
+                        For i = 0 To UBound(dialoguewords)
                             numberofwords = numberofwords + 1
                         Next
                 End Select
@@ -94,7 +93,6 @@ Public Class CharacterReport
                 RichTextBox1.AppendText("Number of characters used: " & UBound(characters).ToString & vbCrLf & vbCrLf)
             End If
             RichTextBox1.AppendText("Cast of charaters used: " & vbCrLf)
-            Dim counter As Integer = 1
             characterlist = ""
             For A As Integer = 0 To UBound(characters)
                 ' The last entry ends with a period. With no characters, index 0 is the last
@@ -108,7 +106,7 @@ Public Class CharacterReport
                 End If
             Next
             RichTextBox1.AppendText(characterlist & vbCrLf & vbCrLf)
-            mydshome.Dispose()
+            mydshead.Dispose()
             mydthead.Dispose()
             mydahead.Dispose()
 
@@ -125,10 +123,9 @@ Public Class CharacterReport
             Dim mydas1 As New OleDbDataAdapter
 
             mydas1.SelectCommand = mycom1
-            Dim mydshome1 As New DataSet("SELECT_DISTINCT")
-            mydas1.Fill(mydshome1, "SELECT_DISTINCT")
-            Dim mydthead1 As New DataTable("DISTINCT_TABLE")
-            mydthead1 = mydshome1.Tables("SELECT_DISTINCT")
+            Dim mydshead1 As New DataSet("SELECT_DISTINCT")
+            mydas1.Fill(mydshead1, "SELECT_DISTINCT")
+            Dim mydthead1 As DataTable = mydshead1.Tables("SELECT_DISTINCT")
             Dim sum1 As Integer = 0
 
             For Each row1 As DataRow In mydthead1.Rows
@@ -139,15 +136,14 @@ Public Class CharacterReport
                 Dim mydas3 As New OleDbDataAdapter
 
                 mydas3.SelectCommand = mycom3
-                Dim mydshome3 As New DataSet("Screen2")
-                Dim mydthead3 As New DataTable("DaterTable2")
-                mydas3.Fill(mydshome3, "Screen2")
+                Dim mydshead3 As New DataSet("Screen2")
+                mydas3.Fill(mydshead3, "Screen2")
 
-                mydthead3 = mydshome3.Tables("Screen2")
-                For Each samedate As DataRow In mydthead3.Rows
-                    Dim series() As String
-                    series = Split(samedate("TheText"), " ")
-                    For i = 0 To UBound(series)
+                Dim mydthead3 As DataTable = mydshead3.Tables("Screen2")
+                For Each linerow As DataRow In mydthead3.Rows
+                    Dim words() As String
+                    words = Split(linerow("TheText"), " ")
+                    For i = 0 To UBound(words)
                         sum1 = sum1 + 1
                     Next
                 Next
@@ -161,7 +157,7 @@ Public Class CharacterReport
                 sum1 = 0
 
                 mycom3.Dispose()
-                mydshome3.Dispose()
+                mydshead3.Dispose()
                 mydthead3.Dispose()
                 mydas3.Dispose()
             Next
@@ -171,11 +167,10 @@ Public Class CharacterReport
             Dim mydas As New OleDbDataAdapter
 
             mydas.SelectCommand = mycom
-            Dim mydshome2 As New DataSet("DATERS")
-            Dim mydthead2 As New DataTable("GetTable")
-            mydas.Fill(mydshome2, "DATERS")
+            Dim mydshead2 As New DataSet("DATERS")
+            mydas.Fill(mydshead2, "DATERS")
 
-            mydthead2 = mydshome2.Tables("DATERS")
+            Dim mydthead2 As DataTable = mydshead2.Tables("DATERS")
 
             For Each getrec As DataRow In mydthead2.Rows
                 RichTextBox1.AppendText(getrec("TheCharacter").replace("##", "'") & ": " & getrec("TheCount") & " words." & vbCrLf)
@@ -184,7 +179,7 @@ Public Class CharacterReport
             RichTextBox1.AppendText(vbCrLf)
             RichTextBox1.AppendText("End of report.")
             mydas1.Dispose()
-            mydshome1.Dispose()
+            mydshead1.Dispose()
             mydthead1.Dispose()
             mydbconn.Close()
         Catch ex As Exception
