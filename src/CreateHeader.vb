@@ -55,10 +55,6 @@ Public Class CreateHeader
             If INT_EXT.SelectedIndex > -1 Then
                 strheader = INT_EXT.SelectedItem & " " & strheader
             End If
-            Dim thertftext As String = RichTextBox1.Rtf
-
-            thertftext = thertftext.Replace("\pard", "\pard\page")
-
             ' This replaces the user's clipboard with plain text, so styling from this box is not
             ' carried over. Clipboard.SetText throws on an empty string.
             Clipboard.SetText(strheader, TextDataFormat.Text)
@@ -70,7 +66,7 @@ Public Class CreateHeader
             ScreenplayToNovel.AddLineToDataSet(ScreenplayToNovel.intLineCount, "HEADER", UCase(strheader), "Description", thelinenumber, UCase(strheader))
             ScreenplayToNovel.RichTextBox1.Select(ScreenplayToNovel.RichTextBox1.SelectionStart - strheader.Length, strheader.Length)
 
-            doit()
+            togglestrikeout()
 
             ScreenplayToNovel.RichTextBox1.DeselectAll()
             ScreenplayToNovel.highlighttext(UCase(strheader), thelinenumber, "LightGreen")
@@ -157,7 +153,7 @@ Public Class CreateHeader
     ''' Toggles strikeout on the main document's current selection, using the same arithmetic as
     ''' Button5.
     ''' </summary>
-    Private Sub doit()
+    Private Sub togglestrikeout()
 
         With ScreenplayToNovel.RichTextBox1.SelectionFont
 
