@@ -471,7 +471,7 @@ bypass:
             Dim mystring As String = ""
 
             For i As Integer = 0 To Me.RichTextBox1.Lines.Count - 1
-                mystring = mystring + RichTextBox1.Lines(i).ToString.Trim + " "
+                mystring = mystring + RichTextBox1.Lines(i).Trim + " "
             Next
 
             mystring = mystring.Trim

@@ -521,7 +521,7 @@ Public Class ScreenplayToNovel
     Public Function RandomString(ByVal size As Integer, ByVal lowerCase As Boolean) As String
         Try
             Dim builder As New System.Text.StringBuilder
-            Dim _random = New Random
+            Dim _random As New Random
             Dim ch As Char
             Dim i As Integer
             For i = 0 To size - 1
