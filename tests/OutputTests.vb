@@ -108,22 +108,14 @@ Public Class OutputTests
                            f.RadioButton1.Checked = True
                            f.go.PerformClick()
                        End Sub)
-                   Ui.When(Of Global.ScreenplayToNovel.report)(
-                       Sub(f)
-                           shown.Add(f.Name)
-                           f.Close()
-                       End Sub)
+                   Note(Of Global.ScreenplayToNovel.report)(shown)
                    main.viewreports.PerformClick()
                    Ui.When(Of Global.ScreenplayToNovel.viewreport)(
                        Sub(f)
                            f.RadioButton2.Checked = True
                            f.go.PerformClick()
                        End Sub)
-                   Ui.When(Of Global.ScreenplayToNovel.CharacterReport)(
-                       Sub(f)
-                           shown.Add(f.Name)
-                           f.Close()
-                       End Sub)
+                   Note(Of Global.ScreenplayToNovel.CharacterReport)(shown)
                    main.viewreports.PerformClick()
                    Assert.Equal({"report", "CharacterReport"}, shown)
                    Assert.Equal({"Please choose a report to view."}, Ui.Messages)
